@@ -1,0 +1,12 @@
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+using System.Security;
+
+namespace PASSPORTLib
+{
+    /// <summary>
+    /// Hidden from COM and handed the scene handle from OnSceneUpdate.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DPassportEvents_OnSceneUpdateEventHandler(short handle);
+}

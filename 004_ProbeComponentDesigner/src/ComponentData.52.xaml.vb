@@ -1,0 +1,4 @@
+Partial Public Class ComponentData
+    Inherits System.Windows.Window
+
+End Class

@@ -1,0 +1,6 @@
+Imports System.Windows.Interop
+
+Partial Public Class ComponentData
+    Inherits System.Windows.Window
+
+End Class

@@ -1,0 +1,5 @@
+Partial Public Class ComponentData
+
+    Inherits System.Windows.Window
+
+End Class

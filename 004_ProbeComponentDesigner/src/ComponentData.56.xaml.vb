@@ -1,0 +1,6 @@
+Imports Microsoft.Win32
+
+Partial Public Class ComponentData
+    Inherits System.Windows.Window
+
+End Class
