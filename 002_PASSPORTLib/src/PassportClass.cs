@@ -52,5 +52,14 @@ namespace PASSPORTLib
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(-552)]
         public virtual extern void AboutBox();
+
+        public virtual extern event _DPassportEvents_OnStatusMessageEventHandler OnStatusMessage;
+        public virtual extern event _DPassportEvents_OnAvatarNewEventHandler OnAvatarNew;
+        public virtual extern event _DPassportEvents_OnAvatarDeleteEventHandler OnAvatarDelete;
+        public virtual extern event _DPassportEvents_OnSceneNewEventHandler OnSceneNew;
+        public virtual extern event _DPassportEvents_OnSceneChangeEventHandler OnSceneChange;
+        public virtual extern event _DPassportEvents_OnSceneDeleteEventHandler OnSceneDelete;
+        public virtual extern event _DPassportEvents_OnSceneUpdateEventHandler OnSceneUpdate;
+        public virtual extern event _DPassportEvents_OnAvatarUpdateEventHandler OnAvatarUpdate;
     }
 }
