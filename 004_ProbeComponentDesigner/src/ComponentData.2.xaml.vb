@@ -8,7 +8,7 @@ Partial Public Class ComponentData
 
     Dim host As New System.Windows.Forms.Integration.WindowsFormsHost()
     Dim axBitM As New AxblaxxunCC3DLib.AxblaxxunCC3D()
-    Dim pi As Single = 3 & "." & 1459265359
+    Dim pi As Single = 3 & "." & 14159265359
     Dim dispatcherTimer As New DispatcherTimer()
     Dim Elem_Lines(100) As Short
     Dim Line_Text(200) As String
@@ -201,6 +201,13 @@ Partial Public Class ComponentData
             SteelShank.IsChecked = True
             RubinTip.IsChecked = True
             CB_Manufacturer.SelectedIndex = 0
+
+            ' One entry per installed PC-DMIS version, shown by its display name; the first one is
+            ' selected, and its folders serve the folder buttons and Export.
+            For Each sExecutable As String In New GetPCDInfo.PCDInfo().AllInstalledValidPCDVersions()
+                CB_PCDVersion.Items.Add(New GetPCDInfo.PCDInfo(sExecutable))
+            Next
+            CB_PCDVersion.SelectedIndex = 0
 
 
             ' Saving comes after the probe-type branches, so the values they set are the ones that

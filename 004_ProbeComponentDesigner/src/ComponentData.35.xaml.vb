@@ -3,8 +3,6 @@ Imports System.Windows
 Partial Public Class ComponentData
     Inherits System.Windows.Window
 
-    Private Num_Faces As Object
-
 #Region "Vrml Writing Subroutine"
     ''' <summary>
     ''' Writes the stylus to file number 1, which the caller must already have open. The file is

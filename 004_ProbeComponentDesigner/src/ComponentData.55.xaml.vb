@@ -11,7 +11,6 @@ Imports System.Windows.Threading.DispatcherPriority
 
 Partial Public Class ComponentData
     Inherits Window
-    Implements System.Windows.Markup.IComponentConnector
 
 #Region "Fields/Properties"
 

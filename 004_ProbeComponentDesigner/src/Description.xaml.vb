@@ -15,21 +15,7 @@ Partial Public Class ComponentData
     ' Probe Data valid in whole module
     ' ---------------------------------
     Private Num_Edges As Int16
-    ''' <summary>
-    ''' These are Object, so the arithmetic on them below is late-bound and the text assigned to
-    ''' length is converted only when it is used.
-    ''' </summary>
-    Private Radius As Object
-    Private length As Object
     ' --------------------------------------------
-
-    Friend WithEvents RB_V1Poly As Global.System.Windows.Controls.RadioButton
-    Friend WithEvents RB_V2Poly As Global.System.Windows.Controls.RadioButton
-    Friend WithEvents GB_V1Polygon As Global.System.Windows.Controls.GroupBox
-    Friend WithEvents V1Polygon_TB_NrOfEdge As Global.System.Windows.Controls.TextBox
-    Friend WithEvents V1Polygon_TB_EdgeLength As Global.System.Windows.Controls.TextBox
-    Friend WithEvents V1Polygon_TB_Height As Global.System.Windows.Controls.TextBox
-    Friend WithEvents GB_V2Polygon As Global.System.Windows.Controls.GroupBox
 
     ''' <summary>
     ''' Shows the first polygon's group box, hides the second and rebuilds the preview. Hidden

@@ -14,12 +14,6 @@ Partial Public Class ComponentData
     Dim H18, H19 As Double
 #End Region
 
-    Friend WithEvents TbExtension_Type_RBCube18 As RadioButton
-    Friend WithEvents TbExtension_Type_RBCone19 As RadioButton
-    Friend WithEvents TbExtension_Type_RBCyl19 As RadioButton
-    Friend WithEvents TbExtension_Type_RBCube19 As RadioButton
-    Friend WithEvents TbExtension_Type_RBSphere19 As RadioButton
-
     ''' <summary>
     ''' Writes to file number 1, which must already be open for output. An empty or non-numeric box
     ''' throws at its first conversion. If that happens inside a block, the lines already printed

@@ -13,12 +13,6 @@ Partial Public Class ComponentData
   Private H20 As Double
   Private H21 As Double
 
-  Friend WithEvents TbExtension_Type_RBCube20 As RadioButton
-  Friend WithEvents TbExtension_Type_RBCone21 As RadioButton
-  Friend WithEvents TbExtension_Type_RBCyl21 As RadioButton
-  Friend WithEvents TbExtension_Type_RBCube21 As RadioButton
-  Friend WithEvents TbExtension_Type_RBSphere21 As RadioButton
-
   ''' <summary>
   ''' Writes part 21's section to file number 1, which must already be open; PrintLine fails on an
   ''' unopened file number.

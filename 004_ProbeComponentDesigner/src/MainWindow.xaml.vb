@@ -4,26 +4,6 @@ Imports System.Windows.Input
 Partial Public Class ComponentData
     Inherits System.Windows.Window
 
-    Friend WithEvents RB_V1Disk As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbDisk_TB_ProbeLenght As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_DZyl As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_HZyl As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_HCone As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_DShank As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_DForce As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_HForce As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_DDisk As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbDisk_TB_HDisk As System.Windows.Controls.TextBox
-
     ''' <summary>
     ''' Runs only on Enter in the HZyl box and validates per probe variant. Each field is checked in
     ''' order, and the first failure shows a message and leaves. Fields before it may already have

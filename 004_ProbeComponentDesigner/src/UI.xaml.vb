@@ -6,11 +6,6 @@ Partial Public Class ComponentData
     Inherits Window
 
     Dim ProbeLenght As String
-    ''' <summary>
-    ''' Holds the total probe length typed by the user; VrmlExtension converts its Text with CDbl
-    ''' and stores it in My.Settings.ProbeLenght.
-    ''' </summary>
-    Friend WithEvents TbExtension_TB_TotalLenght As TextBox
 
 
     'Das ist der Vrml-Extensions Code fertig getippt und vearbeitet.

@@ -10,36 +10,6 @@ Partial Public Class ComponentData
     ''' </summary>
     Dim H1, H2 As Double
 
-    Friend WithEvents Cylinder As System.Windows.Controls.GroupBox
-
-    Friend WithEvents Cone As System.Windows.Controls.GroupBox
-
-    Friend WithEvents TbExtension_Type_RBCone1 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBCyl1 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBCube1 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBCone2 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBCyl2 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBCube2 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_Type_RBSphere2 As System.Windows.Controls.RadioButton
-
-    Friend WithEvents TbExtension_TB1_1 As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbExtension_TB2_1 As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbExtension_TB3_1 As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbExtension_TB1_2 As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbExtension_TB2_2 As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbExtension_TB3_2 As System.Windows.Controls.TextBox
-
 #Region " Part 1 "   'Extension Part 1 
     ''' <summary>
     ''' Writes to file number 1, which must already be open for output. Text that cannot convert to

@@ -3,18 +3,6 @@ Imports System.Windows
 Partial Public Class ComponentData
     Inherits System.Windows.Window
 
-    Friend WithEvents TbSphere_TB_ProbeLenght As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbSphere_TB_DZyl As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbSphere_TB_HZyl As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbSphere_TB_HCone As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbSphere_TB_DShank As System.Windows.Controls.TextBox
-
-    Friend WithEvents TbSphere_TB_DSphere As System.Windows.Controls.TextBox
-
     ''' <summary>
     ''' Update button handler. It checks all six fields, turns decimal commas into points, saves the
     ''' length, then rebuilds the preview. The first failing field stops the run, and the message

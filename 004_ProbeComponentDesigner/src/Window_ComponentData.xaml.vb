@@ -8,22 +8,6 @@ Partial Public Class ComponentData
 
     'An dieser Stelle werden Variabeln global Deklariert 
     '-----------------------------------------------------------------------------------------------------------------------------------------
-    Dim ProbeLenght As String
-
-    ''' <summary>
-    ''' WithEvents lets a Handles clause bind to these fields. In this file only TbDisk_TB_HDisk is
-    ''' bound.
-    ''' </summary>
-    Friend WithEvents RB_V1Disk As System.Windows.Controls.RadioButton
-    Friend WithEvents TbDisk_TB_ProbeLenght As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_DZyl As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_HZyl As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_HCone As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_DShank As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_DForce As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_HForce As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_DDisk As System.Windows.Controls.TextBox
-    Friend WithEvents TbDisk_TB_HDisk As System.Windows.Controls.TextBox
 
 #If Not False Then
     ''' <summary>
