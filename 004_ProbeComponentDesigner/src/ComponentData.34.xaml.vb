@@ -153,29 +153,12 @@ Partial Public Class ComponentData
     End Sub
 
     ''' <summary>
-    ''' Appends the half sphere to file number 1 in the form of VrmlSphere: the 2-unit holder, then
-    ''' the sphere of TbHalfsphere_TB_DSphere at depth 2, where the exported cutsphere sits. The
-    ''' file is closed on success.
+    ''' Appends the half sphere to file number 1 in the form of VrmlSphere: the sphere of
+    ''' TbHalfsphere_TB_DSphere at depth 2, where the exported cutsphere sits, with no adapter, as
+    ''' Export writes it. The file is closed on success.
     ''' </summary>
     Sub VrmlHalfsphere()
         Try
-            PrintLine(1, "#-------------------")
-            PrintLine(1, "# Cylinder")
-            PrintLine(1, "#-------------------")
-            PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -1 0")
-            PrintLine(1, "children[")
-            PrintLine(1, "Shape {")
-            PrintLine(1, "appearance USE Gray")
-            PrintLine(1, "geometry Cylinder {")
-            PrintLine(1, "height 2")
-            PrintLine(1, "radius 1")
-            PrintLine(1, "}")
-            PrintLine(1, "}")
-            PrintLine(1, "]")
-            PrintLine(1, "}")
-            PrintLine(1, "")
-
             PrintLine(1, "#-------------------")
             PrintLine(1, "# Halfsphere")
             PrintLine(1, "#-------------------")
