@@ -271,10 +271,11 @@ Partial Public Class ComponentData
             ' The flag is reset first so that a result from an earlier call cannot carry over when
             ' neither file exists.
             ItemExist = False
-            ' The folder paths are read from the buttons' tooltips. A tooltip of Nothing makes
+            ' The folder paths are read from the buttons' tooltips into variables of this Sub, so
+            ' the files that CreateItem chose stay in its fields. A tooltip of Nothing makes
             ' ToString fail, and that is reported by the Catch.
-            Path1 = Btn_InstallFile.ToolTip.ToString & "\usrprobe.dat"
-            Path2 = Btn_SetupFile.ToolTip.ToString & "\usrprobe.dat"
+            Dim Path1 As String = Btn_InstallFile.ToolTip.ToString & "\usrprobe.dat"
+            Dim Path2 As String = Btn_SetupFile.ToolTip.ToString & "\usrprobe.dat"
 
             ItemName = TB_ItemName.text.ToUpper
             If My.Computer.FileSystem.FileExists(Path1) Then

@@ -94,7 +94,13 @@ Partial Public Class ComponentData
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Starts the item in the form of the polygon probe's entry, then writes part 1.
+    ''' </summary>
     Public Sub ExtensionPart1()
+        PrintLine(1, "ITEM:" & ItemName & " " & C1)
+        PrintLine(1, "color " & ShankMaterial)
+        PrintLine(1, "ribcount 20")
         ExtensionPart(1)
     End Sub
     Public Sub ExtensionPart2()

@@ -587,7 +587,7 @@ Partial Public Class ComponentData
                             DSphere = TbDisk_TB_DDisk.Text
 
                             HotSpot = DSphere
-                            ProbeLenght = TbSphere_TB_ProbeLenght.Text
+                            ProbeLenght = TbDisk_TB_ProbeLenght.Text
 
                             If My.Computer.FileSystem.FileExists(Path1) Then
 
