@@ -88,8 +88,7 @@ namespace AxPASSPORTLib
             {
                 throw new AxHost.InvalidActiveXStateException("GetVersion", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = ocx.GetVersion();
-            return ret;
+            return ocx.GetVersion();
         }
         
         /// <summary>
@@ -102,8 +101,7 @@ namespace AxPASSPORTLib
             {
                 throw new AxHost.InvalidActiveXStateException("AvatarGetNickname", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = ocx.AvatarGetNickname(handle);
-            return ret;
+            return ocx.AvatarGetNickname(handle);
         }
         
         public virtual string SceneGetName(short handle)
@@ -112,8 +110,7 @@ namespace AxPASSPORTLib
             {
                 throw new AxHost.InvalidActiveXStateException("SceneGetName", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = ocx.SceneGetName(handle);
-            return ret;
+            return ocx.SceneGetName(handle);
         }
         
         /// <summary>
@@ -126,8 +123,7 @@ namespace AxPASSPORTLib
             {
                 throw new AxHost.InvalidActiveXStateException("Register", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool ret = ocx.Register(subscribe);
-            return ret;
+            return ocx.Register(subscribe);
         }
         
         public virtual void AboutBox()

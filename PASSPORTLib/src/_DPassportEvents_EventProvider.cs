@@ -55,7 +55,7 @@ namespace PASSPORTLib
             // The ref parameter names the event interface to find. A failing HRESULT surfaces as
             // an exception before either field below is assigned, so the next add retries Init.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pCP);
-            this.m_ConnectionPoint = ((IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             // Init runs only while the connection point is null. By then the old list is null too,
             // so no live sinks are discarded here.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();

@@ -56,7 +56,7 @@ Partial Public Class ComponentData
                 PrintLine(1, "Shape {")
                 PrintLine(1, "geometry TruncatedCone {")
                 PrintLine(1, "appearance USE " & ShkColor)
-                PrintLine(1, "height " & CStr(TbExtension_TB3_8.Text))
+                PrintLine(1, "height " & TbExtension_TB3_8.Text)
                 ' Both radii are TB2_8 halved, so TB2_8 holds a diameter. A bad value here throws
                 ' after the opening lines are written, leaving the block unclosed.
                 PrintLine(1, "topRadius " & CStr(TbExtension_TB2_8.Text / 2))
@@ -79,7 +79,7 @@ Partial Public Class ComponentData
                 PrintLine(1, "Shape {")
                 PrintLine(1, "geometry TruncatedCone {")
                 PrintLine(1, "appearance USE " & ShkColor)
-                PrintLine(1, "height " & CStr(TbExtension_TB3_8.Text))
+                PrintLine(1, "height " & TbExtension_TB3_8.Text)
                 ' The top diameter comes from TB1_8 and the bottom from TB2_8, so the cone tapers
                 ' between the two.
                 PrintLine(1, "topRadius " & CStr(TbExtension_TB1_8.Text / 2))
