@@ -72,7 +72,7 @@ Partial Public Class ComponentData
                 ' This is 360 / N degrees in radians, which holds only when pi contains π before
                 ' this runs. A zero angle makes the divisor in the radius formula zero.
                 Angle = 360 / Num_Edges / 180 * pi
-                length = V1Polygon_TB_EdgeLength.Text
+                length = Val(V1Polygon_TB_EdgeLength.Text)
                 ' Chord of a regular polygon: edge = 2·R·sin(Angle/2), so R = sqrt(edge² / (2·(1 −
                 ' cos Angle))). Six edges of 10 give Angle 1.047, cos 0.5 and R = 10.
                 Radius = (length ^ 2 / 2 / (1 - Cos(Angle))) ^ 0.5
