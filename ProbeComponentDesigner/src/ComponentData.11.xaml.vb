@@ -87,7 +87,7 @@ Partial Public Class ComponentData
                 Num_Edges = V1Polygon_TB_NrOfEdge.Text
                 ' This is the central angle 2*pi/N in radians. For N = 6 it is pi/3.
                 Angle = 360 / (Num_Edges) / 180 * pi
-                length = V1Polygon_TB_EdgeLength.Text
+                length = Double.Parse(V1Polygon_TB_EdgeLength.Text, System.Globalization.CultureInfo.InvariantCulture)
                 ' The circumradius comes from the chord s = R*Sqrt(2*(1 - Cos(Angle))). For N = 6
                 ' and s = 10, Cos is 0.5, so R = Sqrt(100 / 2 / 0.5) = 10.
                 Radius = ((length ^ 2) / 2 / (1 - Cos(Angle))) ^ 0.5
