@@ -105,7 +105,7 @@ Partial Public Class ComponentData
                     ' the radius formula is never zero.
                     Angle = ((360 / Num_Edges) / 180) * pi
 
-                    length = V2Polygon_TB_UpperEdgeLength.Text
+                    length = Val(V2Polygon_TB_UpperEdgeLength.Text)
                     ' Radius of the circumscribed circle from the chord length: with edge s and
                     ' central angle θ, s = 2R·sin(θ/2), so R = √(s²/2 / (1 − cos θ)). For 6 edges
                     ' of length 10, θ = 60°, cos θ = 0.5, and R = √(50 / 0.5) = 10. Only the upper
@@ -226,7 +226,7 @@ Partial Public Class ComponentData
                     Num_Edges = V2Polygon_TB_NrOfEdge.Text
                     Angle = ((360 / Num_Edges) / 180) * pi
 
-                    length = V2Polygon_TB_UpperEdgeLength.Text
+                    length = Val(V2Polygon_TB_UpperEdgeLength.Text)
                     Radius = (((length ^ 2) / 2) / (1 - Math.Cos(Angle))) ^ 0.5
 
                     If Radius >= 50 Then
@@ -330,7 +330,7 @@ Partial Public Class ComponentData
                     Num_Edges = V2Polygon_TB_NrOfEdge.Text
                     Angle = ((360 / Num_Edges) / 180) * pi
 
-                    length = V2Polygon_TB_UpperEdgeLength.Text
+                    length = Val(V2Polygon_TB_UpperEdgeLength.Text)
                     Radius = (((length ^ 2) / 2) / (1 - Math.Cos(Angle))) ^ 0.5
 
                     If Radius >= 50 Then
