@@ -68,7 +68,7 @@ Partial Public Class ComponentData
                     ' reads pi but never sets it. pi must already hold π here, because at 0 the
                     ' angle is 0 and the divisor 1 - Cos(Angle) below becomes 0.
                     Angle = 360 / Num_Edges / 180 * pi
-                    length = V2Polygon_TB_UpperEdgeLength.Text
+                    length = Double.Parse(V2Polygon_TB_UpperEdgeLength.Text, System.Globalization.CultureInfo.InvariantCulture)
 
                     ' Circumradius of a regular polygon from its edge length. For 6 edges of
                     ' length 10: 100 / 2 / 0.5 = 100, so the radius is 10. For 4 edges of length
@@ -175,10 +175,10 @@ Partial Public Class ComponentData
                     If TbHalfsphere_TB_DSphere.Text.Contains(",") Then TbHalfsphere_TB_DSphere.Text = Replace(TbHalfsphere_TB_DSphere.Text, ",", ".")
                     ' Diameters below 10 are divided by 200, so 8 gives 0.04. Larger ones are
                     ' divided by 100, so 20 gives 0.2.
-                    If CDbl(TbHalfsphere_TB_DSphere.Text) < 10 Then
-                        My.Settings.ProbeLenght = CDbl(TbHalfsphere_TB_DSphere.Text) / 200
+                    If Double.Parse(TbHalfsphere_TB_DSphere.Text, System.Globalization.CultureInfo.InvariantCulture) < 10 Then
+                        My.Settings.ProbeLenght = Double.Parse(TbHalfsphere_TB_DSphere.Text, System.Globalization.CultureInfo.InvariantCulture) / 200
                     Else
-                        My.Settings.ProbeLenght = CDbl(TbHalfsphere_TB_DSphere.Text) / 100
+                        My.Settings.ProbeLenght = Double.Parse(TbHalfsphere_TB_DSphere.Text, System.Globalization.CultureInfo.InvariantCulture) / 100
                     End If
                     My.Settings.Save()
                     VrmlBasic()
