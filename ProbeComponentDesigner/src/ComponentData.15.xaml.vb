@@ -211,7 +211,7 @@ Partial Public Class ComponentData
             ' Reached only when every check for the chosen variant has passed. The setting is
             ' saved before CreateItem runs, so the stored length persists even if building the
             ' component then fails.
-            My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+            My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
             My.Settings.Save()
 
             CreateItem()
