@@ -228,7 +228,7 @@ Partial Public Class ComponentData
                 ' Runs only after the branch for the selected variant has passed without Exit Sub.
                 ' Save writes the probe length to the user settings, so it persists beyond this
                 ' window.
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, CultureInfo.InvariantCulture)
                 My.Settings.Save()
                 ' These three preview steps are called in this fixed order, and only after the
                 ' settings have been saved.
