@@ -190,9 +190,9 @@ Partial Public Class ComponentData
                     End If
                 End If
                 ' Only the probe length is stored as a setting; the other dimensions stay in their
-                ' boxes. CDbl parses with the current culture, and by now the text holds a point
-                ' wherever a comma was typed.
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                ' boxes. By now the text holds a point wherever a comma was typed, so it is parsed
+                ' with the invariant culture.
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
                 My.Settings.Save()
                 VrmlBasic()
                 VrmlProbe()
