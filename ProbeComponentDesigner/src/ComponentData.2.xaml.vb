@@ -235,6 +235,7 @@ Partial Public Class ComponentData
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error in Sub Window_Loaded", MessageBoxButton.OK, MessageBoxImage.Error)
+            Me.Show()
 
         End Try
 
@@ -282,7 +283,7 @@ Partial Public Class ComponentData
 
                 ' This FileStream constructor requests read-write access, so a read-only or locked
                 ' file raises an error that is shown in the message box.
-                Dim FS As FileStream = New FileStream(Path1, FileMode.Open)
+                Using FS As FileStream = New FileStream(Path1, FileMode.Open)
 
                 Dim objReader As StreamReader = New StreamReader(FS)
 
@@ -312,7 +313,7 @@ Partial Public Class ComponentData
                                 If ItemName = data(0) Then
                                     ItemExist = True
                                     ' Exit While leaves only the read loop for this file. The
-                                    ' reader is still closed, and the second file is still read
+                                    ' reader is still closed, and the second file is skipped
                                     ' afterwards.
                                     Exit While
                                 Else
@@ -364,13 +365,14 @@ Partial Public Class ComponentData
                 End While
 
                 objReader.Close()
+                End Using
 
             End If
 
-            ' The second file is read even when the first one already matched.
-            If My.Computer.FileSystem.FileExists(Path2) Then
+            ' The second file is read only when the first one did not match.
+            If Not ItemExist AndAlso My.Computer.FileSystem.FileExists(Path2) Then
 
-                Dim FS As FileStream = New FileStream(Path2, FileMode.Open)
+                Using FS As FileStream = New FileStream(Path2, FileMode.Open)
 
                 Dim objReader As StreamReader = New StreamReader(FS)
 
@@ -442,6 +444,7 @@ Partial Public Class ComponentData
                 End While
 
                 objReader.Close()
+                End Using
 
             End If
         Catch ex As Exception
