@@ -195,7 +195,7 @@ Partial Public Class ComponentData
                 End If
 
                 'Werte ins Settings.settings File schreiben 
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
                 ' Save writes the user settings so the stored probe length is kept for the next
                 ' start.
                 My.Settings.Save()
