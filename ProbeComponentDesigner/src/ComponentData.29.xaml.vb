@@ -29,7 +29,7 @@ Partial Public Class ComponentData
             ' the comparison, and an empty text does not convert to 0. Or evaluates all three
             ' operands, so every field is converted even when the first one already fails. For
             ' example, "0.5" passes, while "0" and "-2" both fail.
-            b = (TbExtension_TB1_9.Text <= 0) Or (TbExtension_TB2_9.Text <= 0) Or (TbExtension_TB3_9.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_9.Text) Or IsNotPositive(TbExtension_TB2_9.Text) Or IsNotPositive(TbExtension_TB3_9.Text)
             If b = True Then
                 ' This replaces the missing-values text, so the user learns that the fields were
                 ' filled in but rejected for their values.
@@ -43,7 +43,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_9.Text <= 0) Or (TbExtension_TB3_9.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_9.Text) Or IsNotPositive(TbExtension_TB3_9.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 9 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -54,7 +54,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_9.Text <= 0) Or (TbExtension_TB3_9.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_9.Text) Or IsNotPositive(TbExtension_TB3_9.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 9 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -65,7 +65,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_9.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_9.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 9 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -87,7 +87,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_10.Text <= 0) Or (TbExtension_TB2_10.Text <= 0) Or (TbExtension_TB3_10.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_10.Text) Or IsNotPositive(TbExtension_TB2_10.Text) Or IsNotPositive(TbExtension_TB3_10.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 10 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -97,7 +97,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_10.Text <= 0) Or (TbExtension_TB3_10.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_10.Text) Or IsNotPositive(TbExtension_TB3_10.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 10 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -107,7 +107,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_10.Text <= 0) Or (TbExtension_TB3_10.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_10.Text) Or IsNotPositive(TbExtension_TB3_10.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 10 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -117,7 +117,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_10.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_10.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 10 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -138,7 +138,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_11.Text <= 0) Or (TbExtension_TB2_11.Text <= 0) Or (TbExtension_TB3_11.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_11.Text) Or IsNotPositive(TbExtension_TB2_11.Text) Or IsNotPositive(TbExtension_TB3_11.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 11 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -148,7 +148,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_11.Text <= 0) Or (TbExtension_TB3_11.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_11.Text) Or IsNotPositive(TbExtension_TB3_11.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 11 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -158,7 +158,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_11.Text <= 0) Or (TbExtension_TB3_11.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_11.Text) Or IsNotPositive(TbExtension_TB3_11.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 11 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -168,7 +168,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_11.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_11.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 11 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -189,7 +189,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_12.Text <= 0) Or (TbExtension_TB2_12.Text <= 0) Or (TbExtension_TB3_12.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_12.Text) Or IsNotPositive(TbExtension_TB2_12.Text) Or IsNotPositive(TbExtension_TB3_12.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 12 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -199,7 +199,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_12.Text <= 0) Or (TbExtension_TB3_12.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_12.Text) Or IsNotPositive(TbExtension_TB3_12.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 12 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -209,7 +209,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_12.Text <= 0) Or (TbExtension_TB3_12.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_12.Text) Or IsNotPositive(TbExtension_TB3_12.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 12 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -219,7 +219,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_12.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_12.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 12 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -240,7 +240,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_13.Text <= 0) Or (TbExtension_TB2_13.Text <= 0) Or (TbExtension_TB3_13.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_13.Text) Or IsNotPositive(TbExtension_TB2_13.Text) Or IsNotPositive(TbExtension_TB3_13.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 13 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -250,7 +250,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_13.Text <= 0) Or (TbExtension_TB3_13.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_13.Text) Or IsNotPositive(TbExtension_TB3_13.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 13 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -260,7 +260,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_13.Text <= 0) Or (TbExtension_TB3_13.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_13.Text) Or IsNotPositive(TbExtension_TB3_13.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 13 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -270,7 +270,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_13.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_13.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 13 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -291,7 +291,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_14.Text <= 0) Or (TbExtension_TB2_14.Text <= 0) Or (TbExtension_TB3_14.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_14.Text) Or IsNotPositive(TbExtension_TB2_14.Text) Or IsNotPositive(TbExtension_TB3_14.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 14 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -301,7 +301,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_14.Text <= 0) Or (TbExtension_TB3_14.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_14.Text) Or IsNotPositive(TbExtension_TB3_14.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 14 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -311,7 +311,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_14.Text <= 0) Or (TbExtension_TB3_14.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_14.Text) Or IsNotPositive(TbExtension_TB3_14.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 14 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -321,7 +321,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_14.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_14.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 14 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -342,7 +342,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_15.Text <= 0) Or (TbExtension_TB2_15.Text <= 0) Or (TbExtension_TB3_15.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_15.Text) Or IsNotPositive(TbExtension_TB2_15.Text) Or IsNotPositive(TbExtension_TB3_15.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 15 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -352,7 +352,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_15.Text <= 0) Or (TbExtension_TB3_15.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_15.Text) Or IsNotPositive(TbExtension_TB3_15.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 15 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -362,7 +362,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_15.Text <= 0) Or (TbExtension_TB3_15.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_15.Text) Or IsNotPositive(TbExtension_TB3_15.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 15 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -372,7 +372,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_15.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_15.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 15 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -393,7 +393,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_16.Text <= 0) Or (TbExtension_TB2_16.Text <= 0) Or (TbExtension_TB3_16.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_16.Text) Or IsNotPositive(TbExtension_TB2_16.Text) Or IsNotPositive(TbExtension_TB3_16.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 16 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -403,7 +403,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_16.Text <= 0) Or (TbExtension_TB3_16.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_16.Text) Or IsNotPositive(TbExtension_TB3_16.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 16 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -413,7 +413,7 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB2_16.Text <= 0) Or (TbExtension_TB3_16.Text <= 0)
+            b = IsNotPositive(TbExtension_TB2_16.Text) Or IsNotPositive(TbExtension_TB3_16.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 16 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
@@ -423,13 +423,24 @@ Partial Public Class ComponentData
             If b = True Then
                 Return False
             End If
-            b = (TbExtension_TB1_16.Text <= 0)
+            b = IsNotPositive(TbExtension_TB1_16.Text)
             If b = True Then
                 MessageProofTb = "Die Werte in Komponente 16 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         End If
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Returns True when the text is zero, negative, or cannot be converted to a number.
+    ''' </summary>
+    Private Function IsNotPositive(ByVal text As String) As Boolean
+        Try
+            Return CDbl(text) <= 0
+        Catch ex As InvalidCastException
+            Return True
+        End Try
     End Function
 
 End Class
