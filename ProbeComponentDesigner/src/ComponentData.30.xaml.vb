@@ -19,16 +19,16 @@ Partial Public Class ComponentData
         ' first one in the order cone, cylinder, cube, sphere decides which fields are tested.
         If TbExtension_Type_RBCone17.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_17.Text = Nothing Or TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Then
+            If TbExtension_TB1_17.Text = Nothing Or TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Or Not IsNumeric(TbExtension_TB1_17.Text) Or Not IsNumeric(TbExtension_TB2_17.Text) Or Not IsNumeric(TbExtension_TB3_17.Text) Then
                 ' In VB, comparing Text to Nothing is also true for "", so an empty box lands
                 ' here. This check must come before the CDbl calls, because CDbl of empty text
                 ' throws. For example, TB1="5", TB2="0", TB3="" returns False with the "missing"
                 ' message, not the "<= 0" one.
                 Return False
             ElseIf CDbl(TbExtension_TB1_17.Text) <= 0 Or CDbl(TbExtension_TB2_17.Text) <= 0 Or CDbl(TbExtension_TB3_17.Text) <= 0 Then
-                ' Or evaluates all three CDbl calls, so non-numeric text in any box throws
-                ' InvalidCastException out of this function, even when another value is already <=
-                ' 0. CDbl parses with the current culture, so under German settings "2,5" gives
+                ' Or evaluates all three CDbl calls. Non-numeric text in any box has already
+                ' returned False in the branch above, so no conversion here can fail.
+                ' CDbl parses with the current culture, so under German settings "2,5" gives
                 ' 2.5. For example, TB1="5", TB2="-1", TB3="3" ends here.
                 MessageProofTb = "Die Werte in Komponente 17 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
@@ -36,7 +36,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCyl17.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Then
+            If TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Or Not IsNumeric(TbExtension_TB2_17.Text) Or Not IsNumeric(TbExtension_TB3_17.Text) Then
                 ' The cylinder needs only TB2 and TB3. TB1 is never read, so an empty or
                 ' non-numeric TB1 still passes.
                 Return False
@@ -48,7 +48,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube17.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Then
+            If TbExtension_TB2_17.Text = Nothing Or TbExtension_TB3_17.Text = Nothing Or Not IsNumeric(TbExtension_TB2_17.Text) Or Not IsNumeric(TbExtension_TB3_17.Text) Then
                 ' The cube checks the same two boxes as the cylinder, TB2 and TB3. TB1 is ignored.
                 Return False
             ElseIf CDbl(TbExtension_TB2_17.Text) <= 0 Or CDbl(TbExtension_TB3_17.Text) <= 0 Then
@@ -58,7 +58,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere17.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_17.Text = Nothing Then
+            If TbExtension_TB1_17.Text = Nothing Or Not IsNumeric(TbExtension_TB1_17.Text) Then
                 ' The sphere needs only TB1. TB2 and TB3 are not read, so their contents never
                 ' affect the result.
                 Return False
@@ -81,18 +81,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone18.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_18.Text = Nothing Or TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Then
+            If TbExtension_TB1_18.Text = Nothing Or TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Or Not IsNumeric(TbExtension_TB1_18.Text) Or Not IsNumeric(TbExtension_TB2_18.Text) Or Not IsNumeric(TbExtension_TB3_18.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_18.Text) <= 0 Or CDbl(TbExtension_TB2_18.Text) <= 0 Or CDbl(TbExtension_TB3_18.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 18 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl18.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Then
+            If TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Or Not IsNumeric(TbExtension_TB2_18.Text) Or Not IsNumeric(TbExtension_TB3_18.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_18.Text) <= 0 Or CDbl(TbExtension_TB3_18.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 18 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -101,7 +99,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube18.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Then
+            If TbExtension_TB2_18.Text = Nothing Or TbExtension_TB3_18.Text = Nothing Or Not IsNumeric(TbExtension_TB2_18.Text) Or Not IsNumeric(TbExtension_TB3_18.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_18.Text) <= 0 Or CDbl(TbExtension_TB3_18.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 18 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -110,7 +108,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere18.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_18.Text = Nothing Then
+            If TbExtension_TB1_18.Text = Nothing Or Not IsNumeric(TbExtension_TB1_18.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_18.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 18 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -128,18 +126,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone19.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_19.Text = Nothing Or TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Then
+            If TbExtension_TB1_19.Text = Nothing Or TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Or Not IsNumeric(TbExtension_TB1_19.Text) Or Not IsNumeric(TbExtension_TB2_19.Text) Or Not IsNumeric(TbExtension_TB3_19.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_19.Text) <= 0 Or CDbl(TbExtension_TB2_19.Text) <= 0 Or CDbl(TbExtension_TB3_19.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 19 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl19.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Then
+            If TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Or Not IsNumeric(TbExtension_TB2_19.Text) Or Not IsNumeric(TbExtension_TB3_19.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_19.Text) <= 0 Or CDbl(TbExtension_TB3_19.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 19 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -148,7 +144,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube19.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Then
+            If TbExtension_TB2_19.Text = Nothing Or TbExtension_TB3_19.Text = Nothing Or Not IsNumeric(TbExtension_TB2_19.Text) Or Not IsNumeric(TbExtension_TB3_19.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_19.Text) <= 0 Or CDbl(TbExtension_TB3_19.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 19 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -157,7 +153,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere19.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_19.Text = Nothing Then
+            If TbExtension_TB1_19.Text = Nothing Or Not IsNumeric(TbExtension_TB1_19.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_19.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 19 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -175,18 +171,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone20.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_20.Text = Nothing Or TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Then
+            If TbExtension_TB1_20.Text = Nothing Or TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Or Not IsNumeric(TbExtension_TB1_20.Text) Or Not IsNumeric(TbExtension_TB2_20.Text) Or Not IsNumeric(TbExtension_TB3_20.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_20.Text) <= 0 Or CDbl(TbExtension_TB2_20.Text) <= 0 Or CDbl(TbExtension_TB3_20.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 20 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl20.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Then
+            If TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Or Not IsNumeric(TbExtension_TB2_20.Text) Or Not IsNumeric(TbExtension_TB3_20.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_20.Text) <= 0 Or CDbl(TbExtension_TB3_20.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 20 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -195,7 +189,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube20.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Then
+            If TbExtension_TB2_20.Text = Nothing Or TbExtension_TB3_20.Text = Nothing Or Not IsNumeric(TbExtension_TB2_20.Text) Or Not IsNumeric(TbExtension_TB3_20.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_20.Text) <= 0 Or CDbl(TbExtension_TB3_20.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 20 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -204,7 +198,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere20.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_20.Text = Nothing Then
+            If TbExtension_TB1_20.Text = Nothing Or Not IsNumeric(TbExtension_TB1_20.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_20.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 20 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -222,18 +216,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone21.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_21.Text = Nothing Or TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Then
+            If TbExtension_TB1_21.Text = Nothing Or TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Or Not IsNumeric(TbExtension_TB1_21.Text) Or Not IsNumeric(TbExtension_TB2_21.Text) Or Not IsNumeric(TbExtension_TB3_21.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_21.Text) <= 0 Or CDbl(TbExtension_TB2_21.Text) <= 0 Or CDbl(TbExtension_TB3_21.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 21 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl21.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Then
+            If TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Or Not IsNumeric(TbExtension_TB2_21.Text) Or Not IsNumeric(TbExtension_TB3_21.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_21.Text) <= 0 Or CDbl(TbExtension_TB3_21.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 21 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -242,7 +234,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube21.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Then
+            If TbExtension_TB2_21.Text = Nothing Or TbExtension_TB3_21.Text = Nothing Or Not IsNumeric(TbExtension_TB2_21.Text) Or Not IsNumeric(TbExtension_TB3_21.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_21.Text) <= 0 Or CDbl(TbExtension_TB3_21.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 21 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -251,7 +243,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere21.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_21.Text = Nothing Then
+            If TbExtension_TB1_21.Text = Nothing Or Not IsNumeric(TbExtension_TB1_21.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_21.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 21 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -269,18 +261,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone22.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_22.Text = Nothing Or TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Then
+            If TbExtension_TB1_22.Text = Nothing Or TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Or Not IsNumeric(TbExtension_TB1_22.Text) Or Not IsNumeric(TbExtension_TB2_22.Text) Or Not IsNumeric(TbExtension_TB3_22.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_22.Text) <= 0 Or CDbl(TbExtension_TB2_22.Text) <= 0 Or CDbl(TbExtension_TB3_22.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 22 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl22.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Then
+            If TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Or Not IsNumeric(TbExtension_TB2_22.Text) Or Not IsNumeric(TbExtension_TB3_22.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_22.Text) <= 0 Or CDbl(TbExtension_TB3_22.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 22 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -289,7 +279,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube22.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Then
+            If TbExtension_TB2_22.Text = Nothing Or TbExtension_TB3_22.Text = Nothing Or Not IsNumeric(TbExtension_TB2_22.Text) Or Not IsNumeric(TbExtension_TB3_22.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_22.Text) <= 0 Or CDbl(TbExtension_TB3_22.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 22 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -298,7 +288,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere22.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_22.Text = Nothing Then
+            If TbExtension_TB1_22.Text = Nothing Or Not IsNumeric(TbExtension_TB1_22.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_22.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 22 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -316,18 +306,16 @@ Partial Public Class ComponentData
 
         If TbExtension_Type_RBCone23.IsChecked = True Then
             'Test Cone
-            If TbExtension_TB1_23.Text = Nothing Or TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Then
+            If TbExtension_TB1_23.Text = Nothing Or TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Or Not IsNumeric(TbExtension_TB1_23.Text) Or Not IsNumeric(TbExtension_TB2_23.Text) Or Not IsNumeric(TbExtension_TB3_23.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_23.Text) <= 0 Or CDbl(TbExtension_TB2_23.Text) <= 0 Or CDbl(TbExtension_TB3_23.Text) <= 0 Then
-                ' Non-numeric text in any of the three boxes throws here, because Or converts all
-                ' of them.
                 MessageProofTb = "Die Werte in Komponente 23 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl23.IsChecked = True Then
             'Test Cyl
-            If TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Then
+            If TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Or Not IsNumeric(TbExtension_TB2_23.Text) Or Not IsNumeric(TbExtension_TB3_23.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_23.Text) <= 0 Or CDbl(TbExtension_TB3_23.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 23 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -336,7 +324,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBCube23.IsChecked = True Then
             'Test Cube
-            If TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Then
+            If TbExtension_TB2_23.Text = Nothing Or TbExtension_TB3_23.Text = Nothing Or Not IsNumeric(TbExtension_TB2_23.Text) Or Not IsNumeric(TbExtension_TB3_23.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_23.Text) <= 0 Or CDbl(TbExtension_TB3_23.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 23 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -345,7 +333,7 @@ Partial Public Class ComponentData
             End If
         ElseIf TbExtension_Type_RBSphere23.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_23.Text = Nothing Then
+            If TbExtension_TB1_23.Text = Nothing Or Not IsNumeric(TbExtension_TB1_23.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_23.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 23 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -366,11 +354,10 @@ Partial Public Class ComponentData
         ' returns True.
         If TbExtension_Type_RBSphere24.IsChecked = True Then
             'Test Sphere
-            If TbExtension_TB1_24.Text = Nothing Then
+            If TbExtension_TB1_24.Text = Nothing Or Not IsNumeric(TbExtension_TB1_24.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_24.Text) <= 0 Then
-                ' A value such as "0" or "-2" ends here. Text that CDbl cannot convert throws
-                ' instead of returning False.
+                ' A value such as "0" or "-2" ends here.
                 MessageProofTb = "Die Werte in Komponente 24 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False
