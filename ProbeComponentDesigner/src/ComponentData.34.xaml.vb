@@ -17,8 +17,8 @@ Partial Public Class ComponentData
     ' ################################################################################################
     Sub VrmlSphere()
         ' Appends the stylus parts to file number 1, which the caller must already have open for
-        ' output, and closes it on success. Empty or non-numeric text in any box makes CDbl throw,
-        ' which lands in the Catch below.
+        ' output, and closes it, also after an error. Empty or non-numeric text in any box makes
+        ' CDbl throw, which lands in the Catch below.
         Try
             ' A diameter of 2 matches the holder's radius of 1, so the cylinder is never narrower
             ' than the holder.
@@ -44,7 +44,7 @@ Partial Public Class ComponentData
                 ' Writing the probe length back keeps the text box in step with the clamped shank
                 ' of length 1.
                 TbSphere_TB_ProbeLenght.Text = (H3 - 2).ToString
-                H4 = 2 + CDbl(TbSphere_TB_ProbeLenght.Text)
+                H4 = 2 + CDbl(TbSphere_TB_ProbeLenght.Text) + CDbl(TbSphere_TB_DSphere.Text) / 2 - CDbl(TbSphere_TB_DSphere.Text) / 5
             End If
 
             PrintLine(1, "#-------------------")
@@ -68,14 +68,14 @@ Partial Public Class ComponentData
             PrintLine(1, "# Cylinder")
             PrintLine(1, "#-------------------")
             PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -" & H1 & " 0")
+            PrintLine(1, "translation 0 -" & VrmlNum(H1) & " 0")
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "geometry TruncatedCone {")
             PrintLine(1, "appearance USE Gray")
-            PrintLine(1, "height " & TbSphere_TB_HZyl.Text)
-            PrintLine(1, "topRadius " & CDbl(TbSphere_TB_DZyl.Text) / 2)
-            PrintLine(1, "bottomRadius " & CDbl(TbSphere_TB_DZyl.Text) / 2)
+            PrintLine(1, "height " & VrmlNum(CDbl(TbSphere_TB_HZyl.Text)))
+            PrintLine(1, "topRadius " & VrmlNum(CDbl(TbSphere_TB_DZyl.Text) / 2))
+            PrintLine(1, "bottomRadius " & VrmlNum(CDbl(TbSphere_TB_DZyl.Text) / 2))
             PrintLine(1, "}")
             PrintLine(1, "}")
             PrintLine(1, "]")
@@ -87,14 +87,14 @@ Partial Public Class ComponentData
             PrintLine(1, "# CONE")
             PrintLine(1, "#-------------------")
             PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -" & H2 & " 0")
+            PrintLine(1, "translation 0 -" & VrmlNum(H2) & " 0")
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "geometry TruncatedCone {")
             PrintLine(1, "appearance USE Gray")
-            PrintLine(1, "height " & TbSphere_TB_HCone.Text)
-            PrintLine(1, "topRadius " & CDbl(TbSphere_TB_DZyl.Text) / 2)
-            PrintLine(1, "bottomRadius " & CDbl(TbSphere_TB_DShank.Text) / 2)
+            PrintLine(1, "height " & VrmlNum(CDbl(TbSphere_TB_HCone.Text)))
+            PrintLine(1, "topRadius " & VrmlNum(CDbl(TbSphere_TB_DZyl.Text) / 2))
+            PrintLine(1, "bottomRadius " & VrmlNum(CDbl(TbSphere_TB_DShank.Text) / 2))
             PrintLine(1, "}")
             PrintLine(1, "}")
             PrintLine(1, "]")
@@ -106,16 +106,16 @@ Partial Public Class ComponentData
             PrintLine(1, "# Cylinder")
             PrintLine(1, "#-------------------")
             PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -" & H3 & " 0")
+            PrintLine(1, "translation 0 -" & VrmlNum(H3) & " 0")
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "geometry TruncatedCone {")
             ' USE needs a matching DEF earlier in the file, so ShkColor, TipColor and Gray must
             ' name appearances already written there.
             PrintLine(1, "appearance USE " & ShkColor)
-            PrintLine(1, "height " & TipLenght)
-            PrintLine(1, "topRadius " & CDbl(TbSphere_TB_DShank.Text) / 2)
-            PrintLine(1, "bottomRadius " & CDbl(TbSphere_TB_DShank.Text) / 2)
+            PrintLine(1, "height " & VrmlNum(TipLenght))
+            PrintLine(1, "topRadius " & VrmlNum(CDbl(TbSphere_TB_DShank.Text) / 2))
+            PrintLine(1, "bottomRadius " & VrmlNum(CDbl(TbSphere_TB_DShank.Text) / 2))
             PrintLine(1, "}")
             PrintLine(1, "}")
             PrintLine(1, "]")
@@ -130,13 +130,13 @@ Partial Public Class ComponentData
             PrintLine(1, "# Sphere")
             PrintLine(1, "#-------------------")
             PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -" & H4 & " 0")
+            PrintLine(1, "translation 0 -" & VrmlNum(H4) & " 0")
 
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "appearance USE " & TipColor)
             PrintLine(1, "geometry Sphere {")
-            PrintLine(1, "radius " & CDbl(TbSphere_TB_DSphere.Text) / 2)
+            PrintLine(1, "radius " & VrmlNum(CDbl(TbSphere_TB_DSphere.Text) / 2))
             PrintLine(1, "}")
             PrintLine(1, "}")
             PrintLine(1, "]")
@@ -147,15 +147,20 @@ Partial Public Class ComponentData
             FileClose(1)
 
         Catch ex As Exception
+            FileClose(1)
             MessageBox.Show(ex.Message, "Error in Sub VrmlSphere", MessageBoxButton.OK, MessageBoxImage.Error)
         End Try
 
     End Sub
 
+    Private Function VrmlNum(ByVal value As Double) As String
+        Return value.ToString(System.Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     ''' <summary>
     ''' Appends the half sphere to file number 1 in the form of VrmlSphere: the sphere of
     ''' TbHalfsphere_TB_DSphere at depth 2, where the exported cutsphere sits, with no adapter, as
-    ''' Export writes it. The file is closed on success.
+    ''' Export writes it. The file is closed, also after an error.
     ''' </summary>
     Sub VrmlHalfsphere()
         Try
@@ -178,6 +183,7 @@ Partial Public Class ComponentData
             FileClose(1)
 
         Catch ex As Exception
+            FileClose(1)
             MessageBox.Show(ex.Message, "Error in Sub VrmlHalfsphere", MessageBoxButton.OK, MessageBoxImage.Error)
         End Try
 
