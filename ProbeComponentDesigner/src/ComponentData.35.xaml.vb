@@ -1,4 +1,5 @@
 Imports System.Windows
+Imports System.Globalization
 
 Partial Public Class ComponentData
     Inherits System.Windows.Window
@@ -73,7 +74,7 @@ Partial Public Class ComponentData
             PrintLine(1, "# Cylinder")
             PrintLine(1, "#-------------------")
             PrintLine(1, "Transform {")
-            PrintLine(1, "translation 0 -" & H1 & " 0")
+            PrintLine(1, "translation 0 -" & Convert.ToString(H1, CultureInfo.InvariantCulture) & " 0")
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "geometry TruncatedCone {")
@@ -162,6 +163,7 @@ Partial Public Class ComponentData
 
         Catch ex As Exception
 
+            FileClose(1)
             MessageBox.Show(ex.Message, "Error in Sub VrmlCylinder", MessageBoxButton.OK, MessageBoxImage.Error)
 
         End Try
@@ -184,7 +186,7 @@ Partial Public Class ComponentData
             PrintLine(1, "translation 0 -12 0")
             ' This is a quarter turn about Z, in radians. pi must be set beforehand, or the
             ' rotation is zero.
-            PrintLine(1, "rotation 0 0 0.1 " & pi / 2)
+            PrintLine(1, "rotation 0 0 0.1 " & Convert.ToString(pi / 2, CultureInfo.InvariantCulture))
             PrintLine(1, "children[")
             PrintLine(1, "Shape {")
             PrintLine(1, "appearance USE " & ShkColor)
