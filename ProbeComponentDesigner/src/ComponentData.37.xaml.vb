@@ -74,11 +74,11 @@ Partial Public Class ComponentData
 
             If TbExtension_Type_RBCube4.IsChecked = True Then
                 If TbExtension_Type_RBCube3.IsChecked = True Then
-                    ' This replaces the H4 computed above, so a box is placed from half of TB3_2
-                    ' and not from TB3_4.
-                    H4 = H3 + (TbExtension_TB3_2.Text / 2) + (TbExtension_TB3_3.Text / 2)
+                    ' This replaces the H4 computed above, so a box is placed from half of its
+                    ' own height TB3_4.
+                    H4 = H3 + (TbExtension_TB3_4.Text / 2) + (TbExtension_TB3_3.Text / 2)
                 Else
-                    H4 = H3 + (TbExtension_TB3_2.Text / 2)
+                    H4 = H3 + (TbExtension_TB3_4.Text / 2)
                 End If
 
 
