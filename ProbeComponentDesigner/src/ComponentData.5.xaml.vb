@@ -5,6 +5,7 @@ Imports System.Windows
 Imports System.Windows.Input
 Imports System.Windows.Forms.Integration
 Imports System.Runtime.CompilerServices
+Imports System.Globalization
 
 Partial Public Class ComponentData
     Inherits System.Windows.Window
@@ -107,12 +108,12 @@ Partial Public Class ComponentData
 
 
                     'Neuberechenun der Schafthöhe
-                    Dim Summe As Double = CDbl(TbSphere_TB_HZyl.Text) + CDbl(TbSphere_TB_HCone.Text)
+                    Dim Summe As Double = Double.Parse(TbSphere_TB_HZyl.Text, CultureInfo.InvariantCulture) + Double.Parse(TbSphere_TB_HCone.Text, CultureInfo.InvariantCulture)
                     ' Raises the length to HZyl + HCone + 1 whenever the two heights together
                     ' reach or pass it. For example, HZyl 20 and HCone 5 against a length of 24
                     ' give a sum of 25, so the length becomes 26. A length already above the sum
                     ' is left as the user typed it.
-                    If Summe >= CDbl(TbSphere_TB_ProbeLenght.Text) Or CDbl(TbSphere_TB_HZyl.Text) >= CDbl(TbSphere_TB_ProbeLenght.Text) Then
+                    If Summe >= Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Or Double.Parse(TbSphere_TB_HZyl.Text, CultureInfo.InvariantCulture) >= Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Then
                         TbSphere_TB_ProbeLenght.Text = (Summe + 1).ToString()
                         ' The setting is written and saved only when the length was raised here. A
                         ' typed length that already fits is validated but not stored by this
@@ -221,11 +222,11 @@ Partial Public Class ComponentData
 
 
                     'Neuberechenun der Schafthöhe
-                    Dim Summe As Double = CDbl(TbSphere_TB_HZyl.Text) + CDbl(TbSphere_TB_HCone.Text)
+                    Dim Summe As Double = Double.Parse(TbSphere_TB_HZyl.Text, CultureInfo.InvariantCulture) + Double.Parse(TbSphere_TB_HCone.Text, CultureInfo.InvariantCulture)
                     ' Same rule as in the HZyl handler, with the cone height as the single-height
                     ' test. HZyl 10 and HCone 12 against a length of 22 give a sum of 22, which
                     ' counts as not fitting, so the length becomes 23.
-                    If Summe >= CDbl(TbSphere_TB_ProbeLenght.Text) Or CDbl(TbSphere_TB_HCone.Text) >= CDbl(TbSphere_TB_ProbeLenght.Text) Then
+                    If Summe >= Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Or Double.Parse(TbSphere_TB_HCone.Text, CultureInfo.InvariantCulture) >= Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Then
                         TbSphere_TB_ProbeLenght.Text = (Summe + 1).ToString()
                         My.Settings.ProbeLenght = CDbl(TbSphere_TB_ProbeLenght.Text)
                         My.Settings.Save()
