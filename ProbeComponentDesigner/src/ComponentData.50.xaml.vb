@@ -5,6 +5,7 @@ Imports System.Windows.Controls
 Imports System.ComponentModel.Design
 Imports WinForms = System.Windows.Forms
 Imports Point = System.Windows.Point
+Imports System.Globalization
 
 
 
@@ -40,7 +41,7 @@ Partial Public Class ComponentData
                 PrintLine(1, "Transform {")
                 ' The minus sign is written as text, so a positive H22 places the segment below
                 ' the origin on the Y axis.
-                PrintLine(1, "translation 0 -" + CStr(H22) + " 0")
+                PrintLine(1, "translation 0 -" + H22.ToString(CultureInfo.InvariantCulture) + " 0")
                 PrintLine(1, "children[")
                 PrintLine(1, "Shape {")
                 PrintLine(1, "geometry TruncatedCone {")
@@ -48,8 +49,8 @@ Partial Public Class ComponentData
 
                 PrintLine(1, "height " + TbExtension_TB3_22.Text)
                 ' Both radii come from TB2_22, halved as a diameter. For example, 8 gives 4.
-                PrintLine(1, "topRadius " + CStr(CDbl(TbExtension_TB2_22.Text) / 2))
-                PrintLine(1, "bottomRadius " + CStr(CDbl(TbExtension_TB2_22.Text) / 2))
+                PrintLine(1, "topRadius " + (CDbl(TbExtension_TB2_22.Text) / 2).ToString(CultureInfo.InvariantCulture))
+                PrintLine(1, "bottomRadius " + (CDbl(TbExtension_TB2_22.Text) / 2).ToString(CultureInfo.InvariantCulture))
                 PrintLine(1, "}")
                 PrintLine(1, "}")
                 PrintLine(1, "]")
@@ -62,7 +63,7 @@ Partial Public Class ComponentData
                 PrintLine(1, "# Part 22 Cone")
                 PrintLine(1, "#-------------------")
                 PrintLine(1, "Transform {")
-                PrintLine(1, "translation 0 -" + CStr(H22) + " 0")
+                PrintLine(1, "translation 0 -" + H22.ToString(CultureInfo.InvariantCulture) + " 0")
                 PrintLine(1, "children[")
                 PrintLine(1, "Shape {")
                 PrintLine(1, "geometry TruncatedCone {")
@@ -71,8 +72,8 @@ Partial Public Class ComponentData
                 PrintLine(1, "height " + TbExtension_TB3_22.Text)
                 ' The top radius comes from TB1_22 and the bottom from TB2_22, so the segment
                 ' tapers between the two diameters.
-                PrintLine(1, "topRadius " + CStr(CDbl(TbExtension_TB1_22.Text) / 2))
-                PrintLine(1, "bottomRadius " + CStr(CDbl(TbExtension_TB2_22.Text) / 2))
+                PrintLine(1, "topRadius " + (CDbl(TbExtension_TB1_22.Text) / 2).ToString(CultureInfo.InvariantCulture))
+                PrintLine(1, "bottomRadius " + (CDbl(TbExtension_TB2_22.Text) / 2).ToString(CultureInfo.InvariantCulture))
                 PrintLine(1, "}")
                 PrintLine(1, "}")
                 PrintLine(1, "]")
@@ -94,12 +95,12 @@ Partial Public Class ComponentData
                 PrintLine(1, "# Part 22 Cube")
                 PrintLine(1, "#-------------------")
                 PrintLine(1, "Transform {")
-                PrintLine(1, "translation 0 -" + CStr(H22) + " 0")
+                PrintLine(1, "translation 0 -" + H22.ToString(CultureInfo.InvariantCulture) + " 0")
                 PrintLine(1, "children[")
                 PrintLine(1, "Shape {")
                 PrintLine(1, "geometry Box {")
                 ' Width and depth both use TB2_22, and the height uses TB3_22.
-                PrintLine(1, "size " + CStr(CDbl(TbExtension_TB2_22.Text)) + " " + CStr(CDbl(TbExtension_TB3_22.Text)) + " " + CStr(CDbl(TbExtension_TB2_22.Text)))
+                PrintLine(1, "size " + CDbl(TbExtension_TB2_22.Text).ToString(CultureInfo.InvariantCulture) + " " + CDbl(TbExtension_TB3_22.Text).ToString(CultureInfo.InvariantCulture) + " " + CDbl(TbExtension_TB2_22.Text).ToString(CultureInfo.InvariantCulture))
 
                 PrintLine(1, "}")
                 PrintLine(1, "appearance USE " + ShkColor)
@@ -123,14 +124,14 @@ Partial Public Class ComponentData
                 PrintLine(1, "# Part 22 Sphere")
                 PrintLine(1, "#-------------------")
                 PrintLine(1, "Transform {")
-                PrintLine(1, "translation 0 -" + CStr(H22) + " 0")
+                PrintLine(1, "translation 0 -" + H22.ToString(CultureInfo.InvariantCulture) + " 0")
                 PrintLine(1, "children[")
                 PrintLine(1, "Shape {")
                 ' A sphere uses TipColor, while the other shapes use ShkColor.
                 PrintLine(1, "appearance USE " + TipColor)
                 PrintLine(1, "geometry Sphere {")
 
-                PrintLine(1, "radius " + CStr(CDbl(TbExtension_TB1_22.Text) / 2))
+                PrintLine(1, "radius " + (CDbl(TbExtension_TB1_22.Text) / 2).ToString(CultureInfo.InvariantCulture))
 
                 PrintLine(1, "}")
                 PrintLine(1, "}")
