@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports System.Windows
 Imports System.Windows.Input
 
@@ -76,28 +77,25 @@ Partial Public Class ComponentData
                     ' The probe length must exceed the cylinder height plus the cone height. For
                     ' example, HZyl 20 and HCone 5 give 25, so any typed length of 25 or less is
                     ' raised to 26.
-                    xClick = CDbl(Me.TbSphere_TB_HZyl.Text) + CDbl(Me.TbSphere_TB_HCone.Text)
+                    xClick = Double.Parse(Me.TbSphere_TB_HZyl.Text, CultureInfo.InvariantCulture) + Double.Parse(Me.TbSphere_TB_HCone.Text, CultureInfo.InvariantCulture)
                     ' This check compares against the length as typed, after its comma
                     ' replacement. The one-unit margin is added only when the sum reaches or
                     ' passes that length.
-                    If xClick >= CDbl(Me.TbSphere_TB_ProbeLenght.Text) Then
-                        ' ToString formats the value with the current culture's decimal separator,
-                        ' and this text does not go through the comma replacement again.
-                        Me.TbSphere_TB_ProbeLenght.Text = (xClick + 1).ToString
-                        ' After a length is raised, it is saved and the preview redrawn only if it
-                        ' is larger than the stored setting. Otherwise the field shows the raised
-                        ' value, but the setting and the preview stay as they were.
-                        If CDbl(Me.TbSphere_TB_ProbeLenght.Text) > My.Settings.ProbeLenght Then
-                            My.Settings.ProbeLenght = CDbl(TbSphere_TB_ProbeLenght.Text)
-                            My.Settings.Save()
-                            VrmlBasic()
-                            VrmlProbe()
-                            VrmlUpdate()
-                        End If
+                    If xClick >= Double.Parse(Me.TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Then
+                        ' ToString formats the value with a point as decimal separator, like the
+                        ' text after the comma replacement.
+                        Me.TbSphere_TB_ProbeLenght.Text = (xClick + 1).ToString(CultureInfo.InvariantCulture)
+                        ' After a length is raised, it is saved and the preview redrawn, so the
+                        ' field, the setting and the preview agree.
+                        My.Settings.ProbeLenght = Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture)
+                        My.Settings.Save()
+                        VrmlBasic()
+                        VrmlProbe()
+                        VrmlUpdate()
                     Else
                         ' A typed length longer than HZyl plus HCone is always stored, whether it
                         ' is shorter or longer than the previous setting.
-                        My.Settings.ProbeLenght = CDbl(TbSphere_TB_ProbeLenght.Text)
+                        My.Settings.ProbeLenght = Double.Parse(TbSphere_TB_ProbeLenght.Text, CultureInfo.InvariantCulture)
                         My.Settings.Save()
                         VrmlBasic()
                         VrmlProbe()
@@ -280,7 +278,7 @@ Partial Public Class ComponentData
             End If
             ' The length is saved as typed, after its comma replacement. Saving happens before the
             ' redraw calls, so the stored setting is already updated when they run.
-            My.Settings.ProbeLenght = CDbl(TbCyl_TB_ProbeLenght.Text)
+            My.Settings.ProbeLenght = Double.Parse(TbCyl_TB_ProbeLenght.Text, CultureInfo.InvariantCulture)
             My.Settings.Save()
             VrmlBasic()
             VrmlProbe()
