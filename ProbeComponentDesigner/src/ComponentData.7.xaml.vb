@@ -129,7 +129,7 @@ Partial Public Class ComponentData
 
             ' The validated length is written to the application settings and saved at once, so it
             ' is kept for the next session.
-            My.Settings.ProbeLenght = CDbl(TbCyl_TB_ProbeLenght.Text)
+            My.Settings.ProbeLenght = Val(TbCyl_TB_ProbeLenght.Text)
             My.Settings.Save()
 
             ' CreateItem is reached only when all seven fields have passed.
@@ -363,16 +363,16 @@ Partial Public Class ComponentData
                     End If
 
                     'Neue Berechnung der ProbeLänge:
-                    total = CDbl(TbCyl_TB_HZyl.Text) + CDbl(TbCyl_TB_HCone.Text) + CDbl(TbCyl_TB_HShank.Text)
+                    total = Val(TbCyl_TB_HZyl.Text) + Val(TbCyl_TB_HCone.Text) + Val(TbCyl_TB_HShank.Text)
                     ' delta is the room left for the sphere after the three heights. Example:
                     ' length 50, heights 20 + 5 + 10 = 35, so delta = 15.
-                    delta = CDbl(TbCyl_TB_ProbeLenght.Text) - total
+                    delta = Val(TbCyl_TB_ProbeLenght.Text) - total
                     ' If the room fits the sphere, total becomes heights plus delta, which in
                     ' exact arithmetic is the entered length, so that length is kept. Example:
                     ' delta 15 is at least sphere 4, so the length stays 50.
-                    If delta >= CDbl(TbCyl_TB_DSphere.Text) Then
+                    If delta >= Val(TbCyl_TB_DSphere.Text) Then
                         total = total + delta
-                        If total >= CDbl(TbCyl_TB_ProbeLenght.Text) Or CDbl(TbCyl_TB_HZyl.Text) >= CDbl(TbCyl_TB_ProbeLenght.Text) Then
+                        If total >= Val(TbCyl_TB_ProbeLenght.Text) Or Val(TbCyl_TB_HZyl.Text) >= Val(TbCyl_TB_ProbeLenght.Text) Then
                             ' Double.ToString follows the current culture, so the field may show a
                             ' decimal comma again. The next Enter or export turns it back into a
                             ' point.
@@ -383,8 +383,8 @@ Partial Public Class ComponentData
                     ' diameter. Example: length 30, heights 35, delta -5, sphere 4, new length 39.
                     ' The first branch leaves delta unchanged, so at most one of the two branches
                     ' runs.
-                    If delta < CDbl(TbCyl_TB_DSphere.Text) Then
-                        delta = CDbl(TbCyl_TB_DSphere.Text)
+                    If delta < Val(TbCyl_TB_DSphere.Text) Then
+                        delta = Val(TbCyl_TB_DSphere.Text)
                         total = total + delta
                         TbCyl_TB_ProbeLenght.Text = total.ToString
                     End If
@@ -392,7 +392,7 @@ Partial Public Class ComponentData
 
                     ' Saved after the recalculation, so the settings hold the adjusted length
                     ' rather than the one typed.
-                    My.Settings.ProbeLenght = CDbl(TbCyl_TB_ProbeLenght.Text)
+                    My.Settings.ProbeLenght = Val(Replace(TbCyl_TB_ProbeLenght.Text, ",", "."))
                     My.Settings.Save()
 
                     VrmlBasic()
