@@ -123,23 +123,23 @@ Partial Public Class ComponentData
 
                     ' Sum of the three heights. DZyl and DShank are only checked; they take no
                     ' part in the length fit. Example: 20 + 5 + 10 = 35.
-                    procZyl = CDbl(TbCyl_TB_HZyl.Text) + CDbl(TbCyl_TB_HCone.Text) + CDbl(TbCyl_TB_HShank.Text)
+                    procZyl = DotValue(TbCyl_TB_HZyl.Text) + DotValue(TbCyl_TB_HCone.Text) + DotValue(TbCyl_TB_HShank.Text)
 
                     Dim res As Double
 
                     ' Length left over for the sphere. Example: a probe length of 50 minus 35
                     ' leaves 15.
-                    res = TbCyl_TB_ProbeLenght.Text - procZyl
+                    res = DotValue(TbCyl_TB_ProbeLenght.Text) - procZyl
 
                     ' There is room for a sphere of this diameter. Adding res back gives the
                     ' entered length again, so with 50, 35 and a sphere of 4 the field is
                     ' rewritten as 50. res is not changed in this block, so the next block cannot
                     ' also run.
-                    If res >= TbCyl_TB_DSphere.Text Then
+                    If res >= DotValue(TbCyl_TB_DSphere.Text) Then
                         procZyl = procZyl + res
                         ' Besides the fitted sum reaching the entered length, the field is also
                         ' rewritten when the cone height alone reaches it.
-                        If procZyl >= TbCyl_TB_ProbeLenght.Text Or CDbl(TbCyl_TB_HCone.Text) >= CDbl(TbCyl_TB_ProbeLenght.Text) Then
+                        If procZyl >= DotValue(TbCyl_TB_ProbeLenght.Text) Or DotValue(TbCyl_TB_HCone.Text) >= DotValue(TbCyl_TB_ProbeLenght.Text) Then
                             TbCyl_TB_ProbeLenght.Text = procZyl.ToString
                         End If
                     End If
@@ -148,8 +148,8 @@ Partial Public Class ComponentData
                     ' diameter. Example: heights 35, probe length 50 and sphere 20 give res 15, so
                     ' the length is raised to 55. After this step the length is never below the
                     ' heights plus the sphere.
-                    If res < TbCyl_TB_DSphere.Text Then
-                        res = TbCyl_TB_DSphere.Text
+                    If res < DotValue(TbCyl_TB_DSphere.Text) Then
+                        res = DotValue(TbCyl_TB_DSphere.Text)
                         procZyl = procZyl + res
                         ' ToString formats with the current culture, so the field may show a
                         ' decimal comma again until the next Enter.
@@ -384,25 +384,25 @@ Partial Public Class ComponentData
 
                     ' Same fit as in the cone handler: the three heights are summed and the
                     ' leftover length is compared with the sphere diameter.
-                    procZyl = CDbl(TbCyl_TB_HZyl.Text) + CDbl(TbCyl_TB_HCone.Text) + CDbl(TbCyl_TB_HShank.Text)
+                    procZyl = DotValue(TbCyl_TB_HZyl.Text) + DotValue(TbCyl_TB_HCone.Text) + DotValue(TbCyl_TB_HShank.Text)
 
                     Dim res As Double
 
-                    res = TbCyl_TB_ProbeLenght.Text - procZyl
+                    res = DotValue(TbCyl_TB_ProbeLenght.Text) - procZyl
 
-                    If res >= TbCyl_TB_DSphere.Text Then
+                    If res >= DotValue(TbCyl_TB_DSphere.Text) Then
                         procZyl = procZyl + res
                         ' Besides the fitted sum reaching the entered length, the field is also
                         ' rewritten when the shank height alone reaches it.
-                        If procZyl >= TbCyl_TB_ProbeLenght.Text Or CDbl(TbCyl_TB_HShank.Text) >= CDbl(TbCyl_TB_ProbeLenght.Text) Then
+                        If procZyl >= DotValue(TbCyl_TB_ProbeLenght.Text) Or DotValue(TbCyl_TB_HShank.Text) >= DotValue(TbCyl_TB_ProbeLenght.Text) Then
                             TbCyl_TB_ProbeLenght.Text = procZyl.ToString
                         End If
                     End If
 
                     ' The length is raised to the heights plus one sphere diameter, as in the cone
                     ' handler.
-                    If res < TbCyl_TB_DSphere.Text Then
-                        res = TbCyl_TB_DSphere.Text
+                    If res < DotValue(TbCyl_TB_DSphere.Text) Then
+                        res = DotValue(TbCyl_TB_DSphere.Text)
                         procZyl = procZyl + res
                         TbCyl_TB_ProbeLenght.Text = procZyl.ToString
                     End If
@@ -420,6 +420,13 @@ Partial Public Class ComponentData
             MessageBox.Show(ex.Message, "Error in Sub TbCyl_TB_HShank_KeyDown", MessageBoxButton.OK, MessageBoxImage.Error)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Reads a field text whose decimal separator is a dot, independent of the current culture.
+    ''' </summary>
+    Private Function DotValue(text As String) As Double
+        Return Double.Parse(text, System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 
 #End Region
 
