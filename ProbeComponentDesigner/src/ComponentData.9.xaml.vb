@@ -2,6 +2,7 @@ Imports System.Math
 Imports AxblaxxunCC3DLib
 Imports System.Windows
 Imports System.Windows.Threading
+Imports System.Globalization
 
 Partial Public Class ComponentData
     Inherits System.Windows.Window
@@ -187,28 +188,28 @@ Partial Public Class ComponentData
                     End If
                     ' Example: cylinder height 10, cone height 5 and shank height 20 give 35. An
                     ' entered length of 50 then leaves 15 for CylLeft.
-                    CylHin = CDbl(TbCyl_TB_HZyl.Text) + CDbl(TbCyl_TB_HCone.Text) + CDbl(TbCyl_TB_HShank.Text)
-                    CylLeft = CDbl(TbCyl_TB_ProbeLenght.Text) - CylHin
+                    CylHin = Double.Parse(TbCyl_TB_HZyl.Text, CultureInfo.InvariantCulture) + Double.Parse(TbCyl_TB_HCone.Text, CultureInfo.InvariantCulture) + Double.Parse(TbCyl_TB_HShank.Text, CultureInfo.InvariantCulture)
+                    CylLeft = Double.Parse(TbCyl_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) - CylHin
 
                     ' If the leftover fits the sphere (15 against a sphere diameter of 4), the
                     ' entered length stands.
-                    If CylLeft >= CDbl(TbCyl_TB_DSphere.Text) Then
+                    If CylLeft >= Double.Parse(TbCyl_TB_DSphere.Text, CultureInfo.InvariantCulture) Then
                         CylHin = CylHin + CylLeft
                         ' At this point CylHin is the three heights plus the leftover, which is
                         ' the entered length again, so the box receives that same length.
-                        If CylHin >= CDbl(TbCyl_TB_ProbeLenght.Text) Then
-                            TbCyl_TB_ProbeLenght.Text = CylHin.ToString
+                        If CylHin >= Double.Parse(TbCyl_TB_ProbeLenght.Text, CultureInfo.InvariantCulture) Then
+                            TbCyl_TB_ProbeLenght.Text = CylHin.ToString(CultureInfo.InvariantCulture)
                         End If
-                    ElseIf CylLeft < CDbl(TbCyl_TB_DSphere.Text) Then
-                        CylLeft = CDbl(TbCyl_TB_DSphere.Text)
+                    ElseIf CylLeft < Double.Parse(TbCyl_TB_DSphere.Text, CultureInfo.InvariantCulture) Then
+                        CylLeft = Double.Parse(TbCyl_TB_DSphere.Text, CultureInfo.InvariantCulture)
                         CylHin += CylLeft
-                        TbCyl_TB_ProbeLenght.Text = CylHin.ToString
+                        TbCyl_TB_ProbeLenght.Text = CylHin.ToString(CultureInfo.InvariantCulture)
                     End If
 
                     ' The length is saved only after the stretch step, so the stored value already
                     ' includes any extension. A failed check exits earlier, leaving the stored
                     ' setting as it was.
-                    My.Settings.ProbeLenght = CDbl(TbCyl_TB_ProbeLenght.Text)
+                    My.Settings.ProbeLenght = Double.Parse(TbCyl_TB_ProbeLenght.Text, CultureInfo.InvariantCulture)
                     My.Settings.Save()
                     ' The redraw comes after the box and the setting are updated, so the preview
                     ' shows the adjusted length.
