@@ -235,13 +235,13 @@ Partial Public Class ComponentData
                         Face_Vertex(Num_Faces) = 4
                         Original_FaceVertex(Num_Faces) = Face_Vertex(Num_Faces)
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf(sideNr2 - 1) : VertexY(Num_Vertex) = Yf(sideNr2 - 1) : VertexZ(Num_Vertex) = Z1
+                        VertexX(Num_Vertex) = X(sideNr2 - 1) : VertexY(Num_Vertex) = Y(sideNr2 - 1) : VertexZ(Num_Vertex) = Z1
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf2(sideNr2 - 1) : VertexY(Num_Vertex) = Yf2(sideNr2 - 1) : VertexZ(Num_Vertex) = Z2
+                        VertexX(Num_Vertex) = X2(sideNr2 - 1) : VertexY(Num_Vertex) = Y2(sideNr2 - 1) : VertexZ(Num_Vertex) = Z2
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf2(sideNr2) : VertexY(Num_Vertex) = Yf2(sideNr2) : VertexZ(Num_Vertex) = Z2
+                        VertexX(Num_Vertex) = X2(sideNr2) : VertexY(Num_Vertex) = Y2(sideNr2) : VertexZ(Num_Vertex) = Z2
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf(sideNr2) : VertexY(Num_Vertex) = Yf(sideNr2) : VertexZ(Num_Vertex) = Z1
+                        VertexX(Num_Vertex) = X(sideNr2) : VertexY(Num_Vertex) = Y(sideNr2) : VertexZ(Num_Vertex) = Z1
 
                         V1X = X(sideNr2) - X(sideNr2 - 1) : V1Y = Y(sideNr2) - Y(sideNr2 - 1) : V1Z = 0
                         V2X = X2(sideNr2) - X(sideNr2 - 1) : V2Y = Y2(sideNr2) - Y(sideNr2 - 1) : V2Z = Z2 - Z1
@@ -315,7 +315,7 @@ Partial Public Class ComponentData
                     Original_FaceVertex(Num_Faces) = Face_Vertex(Num_Faces)
                     For topNr2 = 1 To Face_Vertex(Num_Faces)
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf(topNr2) : VertexY(Num_Vertex) = Yf(topNr2) : VertexZ(Num_Vertex) = Z1
+                        VertexX(Num_Vertex) = X(topNr2) : VertexY(Num_Vertex) = Y(topNr2) : VertexZ(Num_Vertex) = Z1
                     Next
                     Num_Faces += 1
                     First_Vertex(Num_Faces) = Num_Vertex + 1
@@ -324,7 +324,7 @@ Partial Public Class ComponentData
                     Original_FaceVertex(Num_Faces) = Face_Vertex(Num_Faces)
                     For bottomNr2 = Face_Vertex(Num_Faces) To 1 Step -1
                         Num_Vertex += 1
-                        VertexX(Num_Vertex) = Xf2(bottomNr2) : VertexY(Num_Vertex) = Yf2(bottomNr2) : VertexZ(Num_Vertex) = Z2
+                        VertexX(Num_Vertex) = X2(bottomNr2) : VertexY(Num_Vertex) = Y2(bottomNr2) : VertexZ(Num_Vertex) = Z2
                     Next
             End Select
 
