@@ -50,7 +50,7 @@ Partial Public Class ComponentData
         If TbExtension_Type_RBCone1.IsChecked = True Then
             ' Comparing Text with Nothing is true for both a null and an empty string. Testing for
             ' empty first keeps CDbl from running on an empty box.
-            If TbExtension_TB1_1.Text = Nothing Or TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Then
+            If TbExtension_TB1_1.Text = Nothing Or TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Or Not IsNumeric(TbExtension_TB1_1.Text) Or Not IsNumeric(TbExtension_TB2_1.Text) Or Not IsNumeric(TbExtension_TB3_1.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_1.Text) < 2 Then
                 MessageProofTb = "Der obere Durchmesser in Komponente 1 darf nicht kleiner 2 sein. Bitte Ändern!"
@@ -62,7 +62,7 @@ Partial Public Class ComponentData
         ElseIf TbExtension_Type_RBCyl1.IsChecked = True Then
             ' Cylinder and cube use only fields 2 and 3. Field 1 is neither required nor read for
             ' them.
-            If TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Then
+            If TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Or Not IsNumeric(TbExtension_TB2_1.Text) Or Not IsNumeric(TbExtension_TB3_1.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_1.Text) < 2 Then
                 MessageProofTb = "Der Durchmesser in Komponente 1 darf nicht kleiner 2 sein. Bitte Ändern!"
@@ -72,7 +72,7 @@ Partial Public Class ComponentData
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube1.IsChecked = True Then
-            If TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Then
+            If TbExtension_TB2_1.Text = Nothing Or TbExtension_TB3_1.Text = Nothing Or Not IsNumeric(TbExtension_TB2_1.Text) Or Not IsNumeric(TbExtension_TB3_1.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_1.Text) < 2 Then
                 MessageProofTb = "Die Breite in Komponente 1 darf nicht kleiner 2 sein. Bitte Ändern!"
@@ -94,21 +94,21 @@ Partial Public Class ComponentData
     Public Function ProofPart2() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 2"
         If TbExtension_Type_RBCone2.IsChecked = True Then
-            If TbExtension_TB1_2.Text = Nothing Or TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Then
+            If TbExtension_TB1_2.Text = Nothing Or TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Or Not IsNumeric(TbExtension_TB1_2.Text) Or Not IsNumeric(TbExtension_TB2_2.Text) Or Not IsNumeric(TbExtension_TB3_2.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_2.Text) <= 0 Or CDbl(TbExtension_TB2_2.Text) <= 0 Or CDbl(TbExtension_TB3_2.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 2 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl2.IsChecked = True Then
-            If TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Then
+            If TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Or Not IsNumeric(TbExtension_TB2_2.Text) Or Not IsNumeric(TbExtension_TB3_2.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_2.Text) <= 0 Or CDbl(TbExtension_TB3_2.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 2 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube2.IsChecked = True Then
-            If TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Then
+            If TbExtension_TB2_2.Text = Nothing Or TbExtension_TB3_2.Text = Nothing Or Not IsNumeric(TbExtension_TB2_2.Text) Or Not IsNumeric(TbExtension_TB3_2.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_2.Text) <= 0 Or CDbl(TbExtension_TB3_2.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 2 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -117,7 +117,7 @@ Partial Public Class ComponentData
         ElseIf TbExtension_Type_RBSphere2.IsChecked = True Then
             ' A sphere uses only field 1, its diameter. Fields 2 and 3 are not read, even if they
             ' hold values.
-            If TbExtension_TB1_2.Text = Nothing Then
+            If TbExtension_TB1_2.Text = Nothing Or Not IsNumeric(TbExtension_TB1_2.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_2.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 2 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -133,7 +133,7 @@ Partial Public Class ComponentData
     Public Function ProofPart3() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 3"
         If TbExtension_Type_RBCone3.IsChecked = True Then
-            If TbExtension_TB1_3.Text = Nothing Or TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Then
+            If TbExtension_TB1_3.Text = Nothing Or TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Or Not IsNumeric(TbExtension_TB1_3.Text) Or Not IsNumeric(TbExtension_TB2_3.Text) Or Not IsNumeric(TbExtension_TB3_3.Text) Then
                 Return False
 
             ElseIf CDbl(TbExtension_TB1_3.Text) <= 0 Or CDbl(TbExtension_TB2_3.Text) <= 0 Or CDbl(TbExtension_TB3_3.Text) <= 0 Then
@@ -141,21 +141,21 @@ Partial Public Class ComponentData
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl3.IsChecked = True Then
-            If TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Then
+            If TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Or Not IsNumeric(TbExtension_TB2_3.Text) Or Not IsNumeric(TbExtension_TB3_3.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_3.Text) <= 0 Or CDbl(TbExtension_TB3_3.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 3 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube3.IsChecked = True Then
-            If TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Then
+            If TbExtension_TB2_3.Text = Nothing Or TbExtension_TB3_3.Text = Nothing Or Not IsNumeric(TbExtension_TB2_3.Text) Or Not IsNumeric(TbExtension_TB3_3.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_3.Text) <= 0 Or CDbl(TbExtension_TB3_3.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 3 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere3.IsChecked = True Then
-                If TbExtension_TB1_3.Text = Nothing Then
+                If TbExtension_TB1_3.Text = Nothing Or Not IsNumeric(TbExtension_TB1_3.Text) Then
                     Return False
             ElseIf CDbl(TbExtension_TB1_3.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 3 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -171,28 +171,28 @@ Partial Public Class ComponentData
     Public Function ProofPart4() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 4"
         If TbExtension_Type_RBCone4.IsChecked = True Then
-            If TbExtension_TB1_4.Text = Nothing Or TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Then
+            If TbExtension_TB1_4.Text = Nothing Or TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Or Not IsNumeric(TbExtension_TB1_4.Text) Or Not IsNumeric(TbExtension_TB2_4.Text) Or Not IsNumeric(TbExtension_TB3_4.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_4.Text) <= 0 Or CDbl(TbExtension_TB2_4.Text) <= 0 Or CDbl(TbExtension_TB3_4.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 4 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl4.IsChecked = True Then
-            If TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Then
+            If TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Or Not IsNumeric(TbExtension_TB2_4.Text) Or Not IsNumeric(TbExtension_TB3_4.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_4.Text) <= 0 Or CDbl(TbExtension_TB3_4.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 4 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube4.IsChecked = True Then
-            If TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Then
+            If TbExtension_TB2_4.Text = Nothing Or TbExtension_TB3_4.Text = Nothing Or Not IsNumeric(TbExtension_TB2_4.Text) Or Not IsNumeric(TbExtension_TB3_4.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_4.Text) <= 0 Or CDbl(TbExtension_TB3_4.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 4 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere4.IsChecked = True Then
-                If TbExtension_TB1_4.Text = Nothing Then
+                If TbExtension_TB1_4.Text = Nothing Or Not IsNumeric(TbExtension_TB1_4.Text) Then
                     Return False
 
             ElseIf CDbl(TbExtension_TB1_4.Text) <= 0 Then
@@ -209,28 +209,28 @@ Partial Public Class ComponentData
     Public Function ProofPart5() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 5"
         If TbExtension_Type_RBCone5.IsChecked = True Then
-            If TbExtension_TB1_5.Text = Nothing Or TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Then
+            If TbExtension_TB1_5.Text = Nothing Or TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Or Not IsNumeric(TbExtension_TB1_5.Text) Or Not IsNumeric(TbExtension_TB2_5.Text) Or Not IsNumeric(TbExtension_TB3_5.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_5.Text) <= 0 Or CDbl(TbExtension_TB2_5.Text) <= 0 Or CDbl(TbExtension_TB3_5.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 5 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl5.IsChecked = True Then
-            If TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Then
+            If TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Or Not IsNumeric(TbExtension_TB2_5.Text) Or Not IsNumeric(TbExtension_TB3_5.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_5.Text) <= 0 Or CDbl(TbExtension_TB3_5.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 5 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube5.IsChecked = True Then
-            If TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Then
+            If TbExtension_TB2_5.Text = Nothing Or TbExtension_TB3_5.Text = Nothing Or Not IsNumeric(TbExtension_TB2_5.Text) Or Not IsNumeric(TbExtension_TB3_5.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_5.Text) <= 0 Or CDbl(TbExtension_TB3_5.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 5 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere5.IsChecked = True Then
-                If TbExtension_TB1_5.Text = Nothing Then
+                If TbExtension_TB1_5.Text = Nothing Or Not IsNumeric(TbExtension_TB1_5.Text) Then
                     Return False
 
             ElseIf CDbl(TbExtension_TB1_5.Text) <= 0 Then
@@ -246,28 +246,28 @@ Partial Public Class ComponentData
     Public Function ProofPart6() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 6"
         If TbExtension_Type_RBCone6.IsChecked = True Then
-            If TbExtension_TB1_6.Text = Nothing Or TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Then
+            If TbExtension_TB1_6.Text = Nothing Or TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Or Not IsNumeric(TbExtension_TB1_6.Text) Or Not IsNumeric(TbExtension_TB2_6.Text) Or Not IsNumeric(TbExtension_TB3_6.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_6.Text) <= 0 Or CDbl(TbExtension_TB2_6.Text) <= 0 Or CDbl(TbExtension_TB3_6.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 6 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl6.IsChecked = True Then
-            If TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Then
+            If TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Or Not IsNumeric(TbExtension_TB2_6.Text) Or Not IsNumeric(TbExtension_TB3_6.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_6.Text) <= 0 Or CDbl(TbExtension_TB3_6.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 6 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube6.IsChecked = True Then
-            If TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Then
+            If TbExtension_TB2_6.Text = Nothing Or TbExtension_TB3_6.Text = Nothing Or Not IsNumeric(TbExtension_TB2_6.Text) Or Not IsNumeric(TbExtension_TB3_6.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_6.Text) <= 0 Or CDbl(TbExtension_TB3_6.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 6 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere6.IsChecked = True Then
-                If TbExtension_TB1_6.Text = Nothing Then
+                If TbExtension_TB1_6.Text = Nothing Or Not IsNumeric(TbExtension_TB1_6.Text) Then
                     Return False
             ElseIf CDbl(TbExtension_TB1_6.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 6 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -283,28 +283,28 @@ Partial Public Class ComponentData
     Public Function ProofPart7() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 7"
         If TbExtension_Type_RBCone7.IsChecked = True Then
-            If TbExtension_TB1_7.Text = Nothing Or TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Then
+            If TbExtension_TB1_7.Text = Nothing Or TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Or Not IsNumeric(TbExtension_TB1_7.Text) Or Not IsNumeric(TbExtension_TB2_7.Text) Or Not IsNumeric(TbExtension_TB3_7.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_7.Text) <= 0 Or CDbl(TbExtension_TB2_7.Text) <= 0 Or CDbl(TbExtension_TB3_7.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 7 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl7.IsChecked = True Then
-            If TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Then
+            If TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Or Not IsNumeric(TbExtension_TB2_7.Text) Or Not IsNumeric(TbExtension_TB3_7.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_7.Text) <= 0 Or CDbl(TbExtension_TB3_7.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 7 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube7.IsChecked = True Then
-            If TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Then
+            If TbExtension_TB2_7.Text = Nothing Or TbExtension_TB3_7.Text = Nothing Or Not IsNumeric(TbExtension_TB2_7.Text) Or Not IsNumeric(TbExtension_TB3_7.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_7.Text) <= 0 Or CDbl(TbExtension_TB3_7.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 7 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere7.IsChecked = True Then
-               If TbExtension_TB1_7.Text = Nothing Then
+               If TbExtension_TB1_7.Text = Nothing Or Not IsNumeric(TbExtension_TB1_7.Text) Then
                     Return False
             ElseIf CDbl(TbExtension_TB1_7.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 7 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
@@ -320,28 +320,28 @@ Partial Public Class ComponentData
     Public Function ProofPart8() As Boolean
         MessageProofTb = "Es fehlen Werte in Komponente 8"
         If TbExtension_Type_RBCone8.IsChecked = True Then
-            If TbExtension_TB1_8.Text = Nothing Or TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Then
+            If TbExtension_TB1_8.Text = Nothing Or TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Or Not IsNumeric(TbExtension_TB1_8.Text) Or Not IsNumeric(TbExtension_TB2_8.Text) Or Not IsNumeric(TbExtension_TB3_8.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB1_8.Text) <= 0 Or CDbl(TbExtension_TB2_8.Text) <= 0 Or CDbl(TbExtension_TB3_8.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 8 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCyl8.IsChecked = True Then
-            If TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Then
+            If TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Or Not IsNumeric(TbExtension_TB2_8.Text) Or Not IsNumeric(TbExtension_TB3_8.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_8.Text) <= 0 Or CDbl(TbExtension_TB3_8.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 8 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBCube8.IsChecked = True Then
-            If TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Then
+            If TbExtension_TB2_8.Text = Nothing Or TbExtension_TB3_8.Text = Nothing Or Not IsNumeric(TbExtension_TB2_8.Text) Or Not IsNumeric(TbExtension_TB3_8.Text) Then
                 Return False
             ElseIf CDbl(TbExtension_TB2_8.Text) <= 0 Or CDbl(TbExtension_TB3_8.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 8 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
                 Return False
             End If
         ElseIf TbExtension_Type_RBSphere8.IsChecked = True Then
-                If TbExtension_TB1_8.Text = Nothing Then
+                If TbExtension_TB1_8.Text = Nothing Or Not IsNumeric(TbExtension_TB1_8.Text) Then
                     Return False
             ElseIf CDbl(TbExtension_TB1_8.Text) <= 0 Then
                 MessageProofTb = "Die Werte in Komponente 8 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
