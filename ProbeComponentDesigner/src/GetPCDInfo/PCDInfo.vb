@@ -10,7 +10,7 @@ Partial Public Class PCDInfo
     ''' ANSI shell entry point that fills a caller-supplied path buffer for the folder id in
     ''' nFolder.
     ''' </summary>
-    Public Declare Function SHGetSpecialFolderPath Lib "shell32.dll" Alias "SHGetSpecialFolderPathA" (ByVal hwndowner As IntPtr, ByVal lpszPath As String, ByVal nFolder As Long, ByVal fCreate As Long) As Long
+    Public Declare Function SHGetSpecialFolderPath Lib "shell32.dll" Alias "SHGetSpecialFolderPathA" (ByVal hwndowner As IntPtr, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Integer) As Integer
 
     ' CSIDL (Constant Special Item ID List) specifies the special folder 
 
