@@ -224,8 +224,10 @@ Partial Public Class PCDInfo
                     ' removed so the result is a plain file path.
                     sExecutable = sExecutable.Replace("""", "")
                     sExecutable = sExecutable.Replace("\\", "\")
-
+                    obj.Close()
                 End If
+                regKey.Close()
+                RK.Close()
                 Trace.WriteLine("GetPCDExecutableFromRegistry - " & sExecutable)
             End If
 
@@ -564,10 +566,11 @@ Partial Public Class PCDInfo
                             End If
                         End If
                     Next
-
+                    UninstProg.Close()
                 End If
 
             Next
+            RegeditKey.Close()
 
         Catch ex As Exception
             GenericExeptionMessage(ex, "GetPCDDisplayNameFromRegistry")
@@ -652,7 +655,10 @@ Partial Public Class PCDInfo
                             End If
                         End If
                     Next
+                    UninstProg.Close()
                 Next
+                RegeditKey.Close()
+                BaseKey.Close()
 
                 ' Second pass: 32-bit uninstall entries, read in the default view.
                 sRegistrySubKey = "SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall"
@@ -663,7 +669,7 @@ Partial Public Class PCDInfo
                 If Not PGB Is Nothing Then
                     With PGB
                         .Style = ProgressBarStyle.Continuous
-                        .Maximum = Uninst.Length - 1
+                        .Maximum = Uninst2.Length - 1
                         .Minimum = 0
                         .Visible = True
                         .Step = 1
@@ -703,8 +709,10 @@ Partial Public Class PCDInfo
                                 End If
                             End If
                         Next
+                        UninstProg.Close()
                     End If
                 Next
+                RegeditKey2.Close()
             End If
         Catch ex As Exception
             ' Errors are shown, not raised, and whatever was collected before the failure is still
@@ -738,10 +746,10 @@ Partial Public Class PCDInfo
         Try
             If Not PGB Is Nothing Then
                 With PGB
-                    .Maximum = sValidPCDInstallFolders.Count - 1
+                    .Maximum = sValidPCDInstallFolders.Count
                     .Minimum = 1
                     .Value = 1
-                    .Step = 0
+                    .Step = 1
                     .Visible = True
                     .Parent.Refresh()
                 End With
