@@ -207,7 +207,7 @@ Partial Public Class ComponentData
                 ' Stored as a Double in the application settings. Save makes it persist across
                 ' runs. By this point the text has passed IsNumeric, the positivity check and the
                 ' comma rewrite.
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
                 My.Settings.Save()
 
                 ' The setting is already saved before these calls. If one of them throws, the
