@@ -1,5 +1,7 @@
 Imports System.Math
 Imports System.Windows
+Imports System.Globalization
+Imports System.Threading
 Imports AxblaxxunCC3DLib
 Imports AxPASSPORTLib
 
@@ -14,7 +16,9 @@ Partial Public Class ComponentData
     ''' </summary>
     Public Sub VrmlDisk()
         Dim HDisk, PosCylinder, PosCone, PosShank, PosForce, PosDisk, HShank As Double
+        Dim SavedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Try
+            Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
             If RB_V1Disk.IsChecked = True Then
 
                 ' Commas become dots before parsing, and the cleaned text is written back. Some
@@ -140,9 +144,9 @@ Partial Public Class ComponentData
                 ' was derived from it.
                 PosShank = 2 + CDbl(TbDisk_TB_HZyl.Text) + CDbl(TbDisk_TB_HCone.Text) + HShank
                 PosForce = PosShank + CDbl(TbDisk_TB_HForce.Text)
-                ' With HForce 4 and HDisk 2, PosForce is 34 and PosDisk is 35. The disk is offset
-                ' by only half its height.
-                PosDisk = PosForce + CDbl(TbDisk_TB_HDisk.Text) / 2
+                ' With HForce 4 and HDisk 2, PosForce is 34 and PosDisk is 36. The disk is offset
+                ' by its full height.
+                PosDisk = PosForce + CDbl(TbDisk_TB_HDisk.Text)
 
                 PrintLine(1, "#-------------------")
                 PrintLine(1, "# Cylinder")
@@ -261,9 +265,12 @@ Partial Public Class ComponentData
             End If
 
         Catch ex As Exception
+            FileClose(1)
             ' CDbl throws on empty or non-numeric text, so such input ends up here. Nodes already
             ' printed stay in the file.
             MessageBox.Show(ex.Message, "Error in Sub VrmlCylinder", MessageBoxButton.OK, MessageBoxImage.Error)
+        Finally
+            Thread.CurrentThread.CurrentCulture = SavedCulture
         End Try
     End Sub
 
