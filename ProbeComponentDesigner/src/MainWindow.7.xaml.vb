@@ -270,7 +270,7 @@ Public Class MainWindow
 
 
             My.Settings.ProbeTyp = "Extension"
-
+            My.Settings.Save()
             WinCom.Lbl_Component.Content = "Customize"
 
             WinCom.TabSphere.IsSelected = False
