@@ -174,10 +174,11 @@ Partial Public Class ComponentData
                     End If
                 End If
 
-                ' CDbl parses the rewritten text with points, not the text as typed. The setting
+                ' The rewritten text with points is parsed with the invariant culture, not the
+                ' text as typed. The setting
                 ' is stored and saved before the preview is rebuilt, so it persists even if a
                 ' later VRML step throws.
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
                 My.Settings.Save()
 
                 ' Reached only when every field required by the chosen variant passed. The three
