@@ -94,8 +94,12 @@ Namespace My
                         s_WindowBeingCreated = New Global.System.Collections.Hashtable
                     End If
                     s_WindowBeingCreated.Add(GetType(T), Nothing)
-                    ' The New constraint on T is what allows this parameterless construction.
-                    Return New T()
+                    Try
+                        ' The New constraint on T is what allows this parameterless construction.
+                        Return New T()
+                    Finally
+                        s_WindowBeingCreated.Remove(GetType(T))
+                    End Try
                 Else
                     Return instance
                 End If
