@@ -211,7 +211,7 @@ Partial Public Class ComponentData
 
             If (TbExtension_Type_RBSphere2.IsChecked) Then
                 If (TbExtension_Type_RBCube1.IsChecked = True) Then
-                    H2 = H1 + TbExtension_TB3_2.Text - TbExtension_TB1_2.Text / 4
+                    H2 = H1 + TbExtension_TB1_2.Text - TbExtension_TB1_2.Text / 4
                 Else
                     ' Example: diameter 5 gives H2 = H1 + 2.5 - 1 = H1 + 1.5.
                     H2 = H1 + TbExtension_TB1_2.Text / 2 - TbExtension_TB1_2.Text / 5
