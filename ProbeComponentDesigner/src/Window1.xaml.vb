@@ -92,10 +92,10 @@ Partial Public Class ComponentData
             If TbSphere_TB_ProbeLenght.Text.Contains(",") Then
                 TbSphere_TB_ProbeLenght.Text = Replace(TbSphere_TB_ProbeLenght.Text, ",", ".")
             End If
-            ' CDbl parses the point-form text under the current culture. The length is saved
+            ' The point-form text is parsed under the invariant culture. The length is saved
             ' before the preview is rebuilt, so an exception in the rebuild still leaves the new
             ' length stored.
-            My.Settings.ProbeLenght = CDbl(TbSphere_TB_ProbeLenght.Text)
+            My.Settings.ProbeLenght = Double.Parse(TbSphere_TB_ProbeLenght.Text, System.Globalization.CultureInfo.InvariantCulture)
             My.Settings.Save()
             VrmlBasic()
             VrmlProbe()
