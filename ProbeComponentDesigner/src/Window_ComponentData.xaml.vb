@@ -191,9 +191,9 @@ Try
                         TbDisk_TB_ProbeLenght.Text = Replace(TbDisk_TB_ProbeLenght.Text, ",", ".")
                     End If
                 End If
-                ' Only the probe length is persisted. CDbl reads the text in the current culture,
-                ' and by now any comma has been replaced by a point.
-                My.Settings.ProbeLenght = CDbl(TbDisk_TB_ProbeLenght.Text)
+                ' Only the probe length is persisted. By now any comma has been replaced by a point,
+                ' so the text is read with the point as decimal separator.
+                My.Settings.ProbeLenght = Double.Parse(TbDisk_TB_ProbeLenght.Text, Globalization.CultureInfo.InvariantCulture)
                 ' The save comes before the VRML calls, so the setting is stored even if one of
                 ' them throws.
                 My.Settings.Save()
