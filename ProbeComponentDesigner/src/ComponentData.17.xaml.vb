@@ -33,8 +33,7 @@ Partial Public Class ComponentData
                     End If
 
                     ' IsNumeric must run before CDbl so that non-numeric text gets a message
-                    ' instead of a conversion exception. Both follow the current culture, so with
-                    ' a comma decimal separator "2,5" passes and converts to 2.5.
+                    ' instead of a conversion exception.
                     If IsNumeric(TbDisk_TB_DShank.Text) = False Then
                         System.Windows.MessageBox.Show("Es können nur Zahlenwerte verwendet werden. Bitte Ändern!", "", MessageBoxButton.OK, MessageBoxImage.Information)
                         Exit Sub

@@ -30,9 +30,8 @@ Partial Public Class ComponentData
                         MessageBox.Show("Es können nur Zahlenwerte verwendet werden. Bitte Ändern!", "", MessageBoxButton.OK, MessageBoxImage.Asterisk)
                         Return
                     End If
-                    ' For this comparison the text is converted with the current culture. Under a
-                    ' culture with a decimal comma, "2,5" compares as 2.5 and passes. Zero and
-                    ' negative values are rejected.
+                    ' For this comparison the text is converted to a number. Zero and negative
+                    ' values are rejected.
                     If TbDisk_TB_DShank.Text <= 0 Then
                         MessageBox.Show("Die Werte dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!", "", MessageBoxButton.OK, MessageBoxImage.Asterisk)
                         Return

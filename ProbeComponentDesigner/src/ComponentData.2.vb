@@ -43,9 +43,7 @@ Partial Public Class ComponentData
                         ' The minus sign is part of the literal, so CubeZUnten must hold the
                         ' distance as a positive value; a negative value would put "--" into the
                         ' line. Example: with CubeZUnten at 12.5 the line starts "connect 0 0
-                        ' -12.5 0 0 1 " and C2 follows right after the last space. If CubeZUnten
-                        ' is numeric, & formats it with the current culture, so a system with a
-                        ' comma decimal separator writes "-12,5".
+                        ' -12.5 0 0 1 " and C2 follows right after the last space.
                         PrintLine(1, "connect 0 0 -" & CubeZUnten & " 0 0 1 " & C2)
                     ElseIf TbExtension_Type_RBCyl2.IsChecked = True Then 'Cyl
                         ' The cylinder ending writes exactly the same text as the cone ending.

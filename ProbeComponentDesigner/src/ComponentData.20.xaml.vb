@@ -40,8 +40,7 @@ Partial Public Class ComponentData
                     End If
                     ' The text is compared with the number 0 by converting it to Double in the
                     ' current culture. This runs before the comma is replaced, so it sees the same
-                    ' text that IsNumeric accepted. For example, "2,5" under a culture with a
-                    ' decimal comma gives 2.5, which passes.
+                    ' text that IsNumeric accepted.
                     If TbDisk_TB_DShank.Text <= 0 Then
                         MessageBox.Show("Die Werte dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!", "", MessageBoxButton.OK, MessageBoxImage.Asterisk)
                         Exit Sub

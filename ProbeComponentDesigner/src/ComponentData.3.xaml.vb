@@ -131,9 +131,7 @@ Partial Public Class ComponentData
                             ' HCone changes here from the cone's own height to the depth where the
                             ' cone ends. With HCyl 10 and a cone height of 5, HCone becomes "15".
                             ' CDbl throws on empty or non-numeric text. Because this runs before
-                            ' any file is opened, bad input writes nothing. CDbl and CStr both
-                            ' follow the current culture, so under German settings 2,5 + 10 is
-                            ' written as "12,5".
+                            ' any file is opened, bad input writes nothing.
                             HCone = CStr(CDbl(HCone) + CDbl(HCyl))
 
                             D2Cone = TbSphere_TB_DShank.Text

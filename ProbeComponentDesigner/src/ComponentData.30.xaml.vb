@@ -28,8 +28,7 @@ Partial Public Class ComponentData
             ElseIf CDbl(TbExtension_TB1_17.Text) <= 0 Or CDbl(TbExtension_TB2_17.Text) <= 0 Or CDbl(TbExtension_TB3_17.Text) <= 0 Then
                 ' Or evaluates all three CDbl calls. Non-numeric text in any box has already
                 ' returned False in the branch above, so no conversion here can fail.
-                ' CDbl parses with the current culture, so under German settings "2,5" gives
-                ' 2.5. For example, TB1="5", TB2="-1", TB3="3" ends here.
+                ' For example, TB1="5", TB2="-1", TB3="3" ends here.
                 MessageProofTb = "Die Werte in Komponente 17 dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!"
 
                 Return False

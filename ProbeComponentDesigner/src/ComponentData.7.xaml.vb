@@ -373,9 +373,6 @@ Partial Public Class ComponentData
                     If delta >= Val(TbCyl_TB_DSphere.Text) Then
                         total = total + delta
                         If total >= Val(TbCyl_TB_ProbeLenght.Text) Or Val(TbCyl_TB_HZyl.Text) >= Val(TbCyl_TB_ProbeLenght.Text) Then
-                            ' Double.ToString follows the current culture, so the field may show a
-                            ' decimal comma again. The next Enter or export turns it back into a
-                            ' point.
                             TbCyl_TB_ProbeLenght.Text = total.ToString
                         End If
                     End If

@@ -151,8 +151,6 @@ Partial Public Class ComponentData
                     If res < DotValue(TbCyl_TB_DSphere.Text) Then
                         res = DotValue(TbCyl_TB_DSphere.Text)
                         procZyl = procZyl + res
-                        ' ToString formats with the current culture, so the field may show a
-                        ' decimal comma again until the next Enter.
                         TbCyl_TB_ProbeLenght.Text = procZyl.ToString
                     End If
 

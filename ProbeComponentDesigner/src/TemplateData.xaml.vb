@@ -34,7 +34,7 @@ Partial Public Class ComponentData
                     End If
                     ' The text is converted to a number in the current culture for this
                     ' comparison; IsNumeric just above ensures it converts. For example "-3" or
-                    ' "0" stops here, while "12,5" passes as 12.5 under a comma-decimal culture.
+                    ' "0" stops here.
                     If TbDisk_TB_DShank.Text <= 0 Then
                         MessageBox.Show("Die Werte dürfen nicht kleiner 0 oder 0 sein. Bitte Ändern!", "", MessageBoxButton.OK, MessageBoxImage.Information)
                         Exit Sub

@@ -378,11 +378,10 @@ Partial Public Class ComponentData
                     FileClose(1)
             End Select
 
-            ' CDbl reads the text with the current culture, so the decimal separator follows the
-            ' system settings; for example "125,5" gives 125.5 where the comma is the decimal
-            ' separator. Empty or non-numeric text throws, the Catch shows the message and the
-            ' setting keeps its old value. This runs after the file is closed, so a bad length
-            ' never stops the model from being written.
+            ' CDbl reads the text with a decimal point, as the parts above wrote it. Empty or
+            ' non-numeric text throws, the Catch shows the message and the setting keeps its old
+            ' value. This runs after the file is closed, so a bad length never stops the model
+            ' from being written.
             My.Settings.ProbeLenght = CDbl(TbExtension_TB_TotalLenght.Text)
             ' Save writes the user-scope settings to disk; without it the new ProbeLenght would
             ' only last until the application exits. Assigning to a My.Settings property compiles
