@@ -12,9 +12,8 @@ Partial Public Class ComponentData
     'Der lange Quellcode
     Sub VrmlExtension()
         ' Writes sections 1 to PartCounter of the VRML extension model, closes file number 1, then
-        ' stores the entered total length. The single Try covers all three steps: an exception in
-        ' any part jumps straight to the Catch, skipping the later parts, FileClose(1) and the
-        ' settings save.
+        ' stores the entered total length. Each part shows its own errors and returns, so the later
+        ' parts, FileClose(1) and the settings save still run after a part has failed.
         Try
             ' PartCounter picks how many sections are written. Only 1 to 24 are handled; any other
             ' value, such as 0 or 25, matches no case, so no part runs, FileClose(1) is not called
