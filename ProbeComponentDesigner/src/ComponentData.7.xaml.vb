@@ -389,7 +389,7 @@ Partial Public Class ComponentData
 
                     ' Saved after the recalculation, so the settings hold the adjusted length
                     ' rather than the one typed.
-                    My.Settings.ProbeLenght = Val(Replace(TbCyl_TB_ProbeLenght.Text, ",", "."))
+                    My.Settings.ProbeLenght = Val(TbCyl_TB_ProbeLenght.Text)
                     My.Settings.Save()
 
                     VrmlBasic()

@@ -1,7 +1,5 @@
 Imports System.Math
 Imports System.Windows
-Imports System.Globalization
-Imports System.Threading
 Imports AxblaxxunCC3DLib
 Imports AxPASSPORTLib
 
@@ -16,9 +14,7 @@ Partial Public Class ComponentData
     ''' </summary>
     Public Sub VrmlDisk()
         Dim HDisk, PosCylinder, PosCone, PosShank, PosForce, PosDisk, HShank As Double
-        Dim SavedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Try
-            Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
             If RB_V1Disk.IsChecked = True Then
 
                 ' Commas become dots before parsing, and the cleaned text is written back. Some
@@ -269,8 +265,6 @@ Partial Public Class ComponentData
             ' CDbl throws on empty or non-numeric text, so such input ends up here. Nodes already
             ' printed stay in the file.
             MessageBox.Show(ex.Message, "Error in Sub VrmlCylinder", MessageBoxButton.OK, MessageBoxImage.Error)
-        Finally
-            Thread.CurrentThread.CurrentCulture = SavedCulture
         End Try
     End Sub
 
