@@ -23,15 +23,15 @@ Partial Public Class ComponentData
                 ' each failure branch below has to undo both the counter and its stored copy.
                 My.Settings.Save()
             Else
-                ' At the limit the counter is left unchanged and execution still continues into
-                ' the Select below.
+                ' At the limit the counter is left unchanged and nothing else happens, so the
+                ' values of segment 24 are kept.
                 MessageBox.Show("Die maximale Anzahl der Komponenten ist erreicht!!", "", MessageBoxButton.OK, MessageBoxImage.Information)
+                Exit Sub
             End If
 
             ' The value of the counter picks the step. Case k means segment k has just been added
-            ' and segment k-1 is the one checked. No case handles a counter of 1 or less, or above
-            ' 24. Those values fall straight through to the value check and preview rebuild at the
-            ' end.
+            ' and segment k-1 is the one checked. No case handles a counter of 1 or less. Such a
+            ' value falls straight through to the value check and preview rebuild at the end.
             Select Case My.Settings.PartCounter
                 ' Step to segment 2. This is the only step that also shows the delete button and
                 ' carries over the combo box selection.
@@ -1412,8 +1412,8 @@ Partial Public Class ComponentData
                     TbExtension_Part_RB_24.Visibility = Windows.Visibility.Visible
             End Select
 
-            ' This value check runs on every path that gets this far, including a click at the
-            ' limit and counters no case handles. Unlike the per-segment checks, a failure here
+            ' This value check runs on every path that gets this far, including counters no
+            ' case handles. Unlike the per-segment checks, a failure here
             ' does not undo the count.
             If TbExtension_ProofValue() Then
 
