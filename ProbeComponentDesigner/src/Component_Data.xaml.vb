@@ -51,14 +51,14 @@ Partial Public Class ComponentData
                     z = z * 2.5
                 End If
                 If PrbTyp = "Extension" Then
-                    ' This changes the stored setting itself, so a later call sees the larger
-                    ' value. For example, 5 becomes 15 on one call and 25 on the next, and then it
-                    ' stops growing.
-                    If My.Settings.ProbeLenght < 20 Then
-                        My.Settings.ProbeLenght = My.Settings.ProbeLenght + 10
+                    ' Only the camera sees the larger value; the stored length stays as it is.
+                    ' For example, 5 gives the camera 15 on every call.
+                    Dim Lenght As Double = My.Settings.ProbeLenght
+                    If Lenght < 20 Then
+                        Lenght = Lenght + 10
                     End If
-                    Y = ((My.Settings.ProbeLenght / 2) + 1) * -1
-                    z = My.Settings.ProbeLenght
+                    Y = ((Lenght / 2) + 1) * -1
+                    z = Lenght
                     z = z * 2
                 End If
 
