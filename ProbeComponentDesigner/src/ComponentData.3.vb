@@ -19,8 +19,8 @@ Partial Public Class ComponentData
             ' ZOben = 220. An empty or non-numeric box makes CDbl throw, and nothing is written
             ' for this segment.
             ZOben = CDbl(TbExtension_TB3_1.Text) + CDbl(TbExtension_TB3_2.Text) + CDbl(TbExtension_TB3_3.Text) + CDbl(TbExtension_TB3_4.Text) + CDbl(TbExtension_TB3_5.Text) + CDbl(TbExtension_TB3_6.Text) + CDbl(TbExtension_TB3_7.Text) + CDbl(TbExtension_TB3_8.Text) + CDbl(TbExtension_TB3_9.Text) + CDbl(TbExtension_TB3_10.Text) + CDbl(TbExtension_TB3_11.Text) + CDbl(TbExtension_TB3_12.Text) + CDbl(TbExtension_TB3_13.Text) + CDbl(TbExtension_TB3_14.Text) + CDbl(TbExtension_TB3_15.Text) + CDbl(TbExtension_TB3_16.Text) + CDbl(TbExtension_TB3_17.Text) + CDbl(TbExtension_TB3_18.Text) + CDbl(TbExtension_TB3_19.Text) + CDbl(TbExtension_TB3_20.Text) + CDbl(TbExtension_TB3_21.Text) + CDbl(TbExtension_TB3_22.Text)
-            ' With a length of 15 for segment 23, ZUnten = 235.
-            ZUnten = ZOben + CDbl(TbExtension_TB3_23.Text)
+            ' With a length of 15 for segment 23, ZUnten = 235. A sphere has no length.
+            If Not TbExtension_Type_RBSphere23.IsChecked = True Then ZUnten = ZOben + CDbl(TbExtension_TB3_23.Text)
             ' The connect line that closes the probe reads the bottom of the last part here.
             CubeZUnten = ZUnten
             If TbExtension_Type_RBCone23.IsChecked = True Then
@@ -80,8 +80,8 @@ Partial Public Class ComponentData
         Try
             ' This sum includes segment 23, so segment 24 starts where segment 23 ends.
             ZOben = CDbl(TbExtension_TB3_1.Text) + CDbl(TbExtension_TB3_2.Text) + CDbl(TbExtension_TB3_3.Text) + CDbl(TbExtension_TB3_4.Text) + CDbl(TbExtension_TB3_5.Text) + CDbl(TbExtension_TB3_6.Text) + CDbl(TbExtension_TB3_7.Text) + CDbl(TbExtension_TB3_8.Text) + CDbl(TbExtension_TB3_9.Text) + CDbl(TbExtension_TB3_10.Text) + CDbl(TbExtension_TB3_11.Text) + CDbl(TbExtension_TB3_12.Text) + CDbl(TbExtension_TB3_13.Text) + CDbl(TbExtension_TB3_14.Text) + CDbl(TbExtension_TB3_15.Text) + CDbl(TbExtension_TB3_16.Text) + CDbl(TbExtension_TB3_17.Text) + CDbl(TbExtension_TB3_18.Text) + CDbl(TbExtension_TB3_19.Text) + CDbl(TbExtension_TB3_20.Text) + CDbl(TbExtension_TB3_21.Text) + CDbl(TbExtension_TB3_22.Text) + CDbl(TbExtension_TB3_23.Text)
-            ZUnten = ZOben + CDbl(TbExtension_TB3_24.Text)
-            ' Segment 24 can only be written as a sphere tip.
+            If Not TbExtension_Type_RBSphere24.IsChecked = True Then ZUnten = ZOben + CDbl(TbExtension_TB3_24.Text)
+            ' Segment 24 can only be written as a sphere tip, which has no length.
             If TbExtension_Type_RBSphere24.IsChecked = True Then
                 PrintLine(1, "color " & TipMaterial)
                 PrintLine(1, "sphere 0 0 -" & CDbl(TbExtension_TB_TotalLenght.Text) & " " & CDbl(TbExtension_TB1_24.Text))
@@ -178,7 +178,8 @@ Partial Public Class ComponentData
             For Part As Integer = 1 To Number - 1
                 ZOben = ZOben + CDbl(PartField("TB3_", Part).Text)
             Next
-            ZUnten = ZOben + CDbl(PartField("TB3_", Number).Text)
+            ' A sphere has no height: its tip is placed at the total length below.
+            If Not PartShape("Sphere", Number) Then ZUnten = ZOben + CDbl(PartField("TB3_", Number).Text)
             ' The connect line that closes the probe reads the bottom of the last part here.
             CubeZUnten = ZUnten
             If PartShape("Cone", Number) Then

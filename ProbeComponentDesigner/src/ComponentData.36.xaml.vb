@@ -20,7 +20,9 @@ Partial Public Class ComponentData
 
             ' A cube in part 2 shifts this part down by half of TB3_2. For example, with H2 = 10,
             ' TB3_3 = 4 and TB3_2 = 6, H3 = 10 + 4 + 3 = 17.
-            If TbExtension_Type_RBCube2.IsChecked = True Then
+            If TbExtension_Type_RBSphere3.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube2.IsChecked = True Then
                 H3 = H2 + TbExtension_TB3_3.Text + (TbExtension_TB3_2.Text / 2)
             Else
                 H3 = H2 + TbExtension_TB3_3.Text

@@ -20,7 +20,9 @@ Partial Public Class ComponentData
         Try
 
             'Part 4
-            If TbExtension_Type_RBCube3.IsChecked = True Then
+            If TbExtension_Type_RBSphere4.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube3.IsChecked = True Then
                 ' The "+" adds numbers here because H3 is a Double, so the text is converted.
                 ' Example: H3 = 40, TB3_4 = 20 and TB3_3 = 10 give H4 = 40 + 20 + 5 = 65.
                 H4 = H3 + TbExtension_TB3_4.Text + (TbExtension_TB3_3.Text / 2)

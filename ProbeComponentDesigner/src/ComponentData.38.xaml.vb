@@ -11,7 +11,9 @@ Partial Public Class ComponentData
 
             ' When part 5 is a cube, half of its height is added on top of H5. The text values are
             ' converted to numbers here, so non-numeric input throws and ends up in the Catch.
-            If TbExtension_Type_RBCube5.IsChecked Then
+            If TbExtension_Type_RBSphere6.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube5.IsChecked Then
                 H6 = H5 + TbExtension_TB3_6.Text + TbExtension_TB3_5.Text / 2
             Else
                 H6 = H5 + TbExtension_TB3_6.Text

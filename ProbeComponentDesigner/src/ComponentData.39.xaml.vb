@@ -17,7 +17,9 @@ Partial Public Class ComponentData
 
             ' This offset holds for the cylinder and cone; the box and sphere branches compute
             ' their own. H6 10 and TB3_7 4 give 14, plus half of TB3_6 after a cube.
-            If TbExtension_Type_RBCube6.IsChecked Then
+            If TbExtension_Type_RBSphere7.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube6.IsChecked Then
                 H7 = H6 + TbExtension_TB3_7.Text + (TbExtension_TB3_6.Text / 2)
             Else
                 H7 = H6 + TbExtension_TB3_7.Text

@@ -32,7 +32,9 @@ Partial Public Class ComponentData
             ' This is only an attempt
             ' Maybe it can be done better !!
 
-            If TbExtension_Type_RBCube7.IsChecked = True Then
+            If TbExtension_Type_RBSphere8.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube7.IsChecked = True Then
                 ' Part 7 is a cube
                 H8 = H7 + TbExtension_TB3_8.Text + TbExtension_TB3_7.Text / 2
             Else

@@ -16,7 +16,9 @@ Partial Public Class ComponentData
 
             ' When part 8 is a cube, only half its height is added, because cubes are placed by
             ' their centre. For example, with H8 = 20, TB3_9 = 10 and TB3_8 = 4, H9 = 32.
-            If TbExtension_Type_RBCube8.IsChecked = True Then
+            If TbExtension_Type_RBSphere9.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube8.IsChecked = True Then
                 H9 = H8 + TbExtension_TB3_9.Text + TbExtension_TB3_8.Text / 2  'for Part 8 view
             Else
                 H9 = H8 + TbExtension_TB3_9.Text  'for Part 8 view

@@ -16,7 +16,9 @@ Partial Public Class ComponentData
         ' H9 is only read here, so the position of part nine must already be computed. This
         ' routine writes to file number 1, which must already be open.
         Try
-            If TbExtension_Type_RBCube9.IsChecked Then
+            If TbExtension_Type_RBSphere10.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube9.IsChecked Then
                 ' A box is centred on its translation, so a box in part nine adds half its length.
                 ' With H9 = 20, TB3_10 = 5 and TB3_9 = 4, H10 = 27.
                 H10 = H9 + CDbl(TbExtension_TB3_10.Text) + CDbl(TbExtension_TB3_9.Text) / 2

@@ -12,7 +12,9 @@ Partial Public Class ComponentData
         Try
 
             ' The cylinder and cone use this H11. The cube and sphere compute their own below.
-            If TbExtension_Type_RBCube10.IsChecked Then
+            If TbExtension_Type_RBSphere11.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube10.IsChecked Then
                 ' Option Strict Off lets the text be used as numbers here. Text that is not a
                 ' number throws and lands in the Catch. For example, with H10 = 30, part 11 = 20
                 ' and a part 10 cube of 10, H11 = 30 + 20 + 5 = 55.

@@ -10,7 +10,9 @@ Partial Public Class ComponentData
     Public Sub VrmlExtensionPart12()
         Try
             ' --------------------------Part12 Set Level 2 of Parts component--------------------------------       
-            If TbExtension_Type_RBCube11.IsChecked Then
+            If TbExtension_Type_RBSphere12.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube11.IsChecked Then
                 ' The default offset is H11 plus the part 12 length, plus half of part 11's length
                 ' when part 11 is a cube. For example, H11 = 40, part 12 = 20 and a cube part 11
                 ' of 10 give 65.

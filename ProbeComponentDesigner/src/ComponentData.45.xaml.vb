@@ -14,8 +14,10 @@ Partial Public Class ComponentData
         Try
 
             ' When part 13 is a cube, half of its height is added to H13. TB3_14 is parsed here
-            ' for every shape, so it must hold a number even when a sphere is chosen.
-            If TbExtension_Type_RBCube13.IsChecked = True Then
+            ' for every shape but the sphere, so it must then hold a number.
+            If TbExtension_Type_RBSphere14.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube13.IsChecked = True Then
                 H14 = H13 + CDbl(TbExtension_TB3_14.Text) + CDbl(TbExtension_TB3_13.Text) / 2
             Else
                 H14 = H13 + CDbl(TbExtension_TB3_14.Text)

@@ -10,7 +10,9 @@ Partial Public Class ComponentData
     ''' </summary>
     Sub VrmlExtensionPart15()
         Try
-            If TbExtension_Type_RBCube14.IsChecked = True Then
+            If TbExtension_Type_RBSphere15.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube14.IsChecked = True Then
                 H15 = H14 + TbExtension_TB3_15.Text + (TbExtension_TB3_14.Text / 2)
             Else
                 H15 = H14 + TbExtension_TB3_15.Text

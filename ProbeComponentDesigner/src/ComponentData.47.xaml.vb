@@ -13,7 +13,9 @@ Partial Public Class ComponentData
     Sub VrmlExtensionPart16()
         Try
 
-            If TbExtension_Type_RBCube15.IsChecked = True Then
+            If TbExtension_Type_RBSphere16.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube15.IsChecked = True Then
                 ' A String operand beside a Double is converted to a number, so this adds rather
                 ' than concatenates. Example: H15=40, TB3_16=10, TB3_15=6 gives 40+10+3=53.
                 H16 = H15 + TbExtension_TB3_16.Text + (TbExtension_TB3_15.Text) / 2

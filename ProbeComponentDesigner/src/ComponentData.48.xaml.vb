@@ -15,7 +15,9 @@ Partial Public Class ComponentData
 
             ' A cube as part 16 adds half its height, e.g. H16 = 10, TB3_17 = 5, TB3_16 = 4 gives
             ' 10 + 5 + 2 = 17.
-            If TbExtension_Type_RBCube16.IsChecked Then
+            If TbExtension_Type_RBSphere17.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube16.IsChecked Then
                 H17 = H16 + CDbl(TbExtension_TB3_17.Text) + (CDbl(TbExtension_TB3_16.Text) / 2)
             Else
                 H17 = H16 + CDbl(TbExtension_TB3_17.Text)

@@ -16,7 +16,9 @@ Partial Public Class ComponentData
             ' H19 is a Double and comes first, so each + here adds numbers. If two text boxes were
             ' added directly, + would join their strings. When part 19 is a cube, half its height
             ' is added too, e.g. H19 30, TB3_20 10, TB3_19 4 gives 42.
-            If TbExtension_Type_RBCube19.IsChecked Then
+            If TbExtension_Type_RBSphere20.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube19.IsChecked Then
                 H20 = H19 + TbExtension_TB3_20.Text + TbExtension_TB3_19.Text / 2
             Else
                 H20 = H19 + TbExtension_TB3_20.Text

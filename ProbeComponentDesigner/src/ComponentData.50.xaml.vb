@@ -26,7 +26,9 @@ Partial Public Class ComponentData
             ' Cylinder and cone keep this offset. The cube and sphere branches overwrite it with
             ' their own rule. If part 21 is a cube, half its height is added, e.g. H21 = 40,
             ' TB3_22 = 10, TB3_21 = 6 gives 40 + 10 + 3 = 53.
-            If TbExtension_Type_RBCube21.IsChecked Then
+            If TbExtension_Type_RBSphere22.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube21.IsChecked Then
                 H22 = H21 + CDbl(TbExtension_TB3_22.Text) + CDbl(TbExtension_TB3_21.Text) / 2
             Else
                 H22 = H21 + CDbl(TbExtension_TB3_22.Text)

@@ -21,7 +21,9 @@ Partial Class ComponentData
             ' Offsets grow downward from the origin. When segment 17 is a cube, half its height
             ' TB3_17 is added too. For example, H17 = 40, TB3_18 = 10 and TB3_17 = 6 give H18 =
             ' 53.
-            If TbExtension_Type_RBCube17.IsChecked Then
+            If TbExtension_Type_RBSphere18.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube17.IsChecked Then
                 H18 = H17 + TbExtension_TB3_18.Text + (TbExtension_TB3_17.Text / 2)
             Else
                 H18 = H17 + TbExtension_TB3_18.Text

@@ -25,7 +25,13 @@ Partial Public Class ComponentData
             ' H18 must come first. Double plus String adds the numbers, but String plus String
             ' would join the two texts. Cylinder and cone move down by the full height of part 19,
             ' and the cube and sphere blocks below replace this value.
-            If TbExtension_Type_RBCube18.IsChecked = True Then H19 = H18 + TbExtension_TB3_19.Text + TbExtension_TB3_18.Text / 2 Else H19 = H18 + TbExtension_TB3_19.Text
+            If TbExtension_Type_RBSphere19.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube18.IsChecked = True Then
+                H19 = H18 + TbExtension_TB3_19.Text + TbExtension_TB3_18.Text / 2
+            Else
+                H19 = H18 + TbExtension_TB3_19.Text
+            End If
 
             If TbExtension_Type_RBCyl19.IsChecked = True Then
                 PrintLine(1, "#-------------------")

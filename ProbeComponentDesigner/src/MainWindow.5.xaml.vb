@@ -28,7 +28,9 @@ Partial Public Class ComponentData
 
       'next shank part
       'pass extension length from previous part
-      If TbExtension_Type_RBCube20.IsChecked = True Then
+      If TbExtension_Type_RBSphere21.IsChecked = True Then
+        ' A sphere has no height to add: its place is set from its diameter below.
+      ElseIf TbExtension_Type_RBCube20.IsChecked = True Then
         ' If part 20 is a cube, half its height TB3_20 is added too. With H20 10, TB3_21 4 and
         ' TB3_20 6 this gives 10 + 4 + 3 = 17.
         H21 = H20 + CDbl(TbExtension_TB3_21.Text) + CDbl(TbExtension_TB3_20.Text) / 2

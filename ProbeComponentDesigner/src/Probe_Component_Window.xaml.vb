@@ -18,9 +18,11 @@ Partial Public Class ComponentData
 
         Try
 
-            ' This runs for every shape, so TB3_5 must parse as a number even when a sphere is
-            ' chosen. A parse failure jumps straight to the message box.
-            If TbExtension_Type_RBCube4.IsChecked = True Then
+            ' This runs for every shape but the sphere, so TB3_5 must then parse as a number. A
+            ' parse failure jumps straight to the message box.
+            If TbExtension_Type_RBSphere5.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube4.IsChecked = True Then
                 ' A cube in part 4 is centred on H4, so half its height is added to start below
                 ' its bottom face.
                 H5 = H4 + CDbl(TbExtension_TB3_5.Text) + (CDbl(TbExtension_TB3_4.Text) / 2)

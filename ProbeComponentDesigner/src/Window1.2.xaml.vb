@@ -130,7 +130,9 @@ Partial Public Class ComponentData
     ''' </summary>
     Sub VrmlExtensionPart2()
         Try
-            If (TbExtension_Type_RBCube1.IsChecked = True) Then
+            If TbExtension_Type_RBSphere2.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf (TbExtension_Type_RBCube1.IsChecked = True) Then
                 ' For a cube, H1 holds its centre, so the other half height is added back.
                 ' Example: TB3_1 = 10 and TB3_2 = 5 give H1 = 7 and H2 = 7 + 5 + 5 = 17.
                 H2 = H1 + TbExtension_TB3_2.Text + TbExtension_TB3_1.Text / 2

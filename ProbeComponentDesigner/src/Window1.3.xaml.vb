@@ -19,7 +19,9 @@ Partial Public Class ComponentData
         Try
             ' A Box is centred on its translation, so when part 22 is a box, half its height still
             ' reaches below H22 and is added here.
-            If TbExtension_Type_RBCube22.IsChecked Then
+            If TbExtension_Type_RBSphere23.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube22.IsChecked Then
                 H23 = H22 + CDbl(TbExtension_TB3_23.Text) + CDbl(TbExtension_TB3_22.Text) / 2.0
             Else
                 H23 = H22 + CDbl(TbExtension_TB3_23.Text)
@@ -150,7 +152,9 @@ Partial Public Class ComponentData
     ''' </summary>
     Public Sub VrmlExtensionPart24()
         Try
-            If TbExtension_Type_RBCube23.IsChecked Then
+            If TbExtension_Type_RBSphere24.IsChecked Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube23.IsChecked Then
                 ' Same rule as part 23: a box above leaves half its height below H23.
                 H24 = H23 + CDbl(TbExtension_TB3_24.Text) + CDbl(TbExtension_TB3_23.Text) / 2.0
             Else

@@ -16,7 +16,9 @@ Partial Public Class ComponentData
             ' H13 grows downward and is written as a negative Y translation. Text fields convert
             ' to Double implicitly, so empty or non-numeric text fails here before anything is
             ' printed.
-            If TbExtension_Type_RBCube12.IsChecked = True Then
+            If TbExtension_Type_RBSphere13.IsChecked = True Then
+                ' A sphere has no height to add: its place is set from its diameter below.
+            ElseIf TbExtension_Type_RBCube12.IsChecked = True Then
                 ' After a cube in part 12, half of that cube's length is also added. For example,
                 ' H12=10, TB3_13=5 and TB3_12=4 give 17.
                 H13 = H12 + TbExtension_TB3_13.Text + TbExtension_TB3_12.Text / 2
